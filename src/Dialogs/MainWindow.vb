@@ -1,0 +1,1383 @@
+Imports System.IO
+Imports System.ComponentModel
+Imports System.EnterpriseServices
+Imports System.Text
+Imports System.Text.RegularExpressions
+Imports Un4seen.Bass
+Imports Un4seen.Bass.AddOn.Tags
+Imports Un4seen.Bass.AddOn.Wma
+Imports Un4seen.Bass.AddOn.Mpc
+
+Namespace Dialogs
+<JustInTimeActivation(True)> _
+Public Class MainWindow
+
+#Region "API calls"
+    Declare Function SendMessage Lib "user32.dll" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
+#End Region
+
+#Region "Variables"
+    Public Const BaseQueryFlag As Long = 4096L
+    Public Const DurationQueryFlag As Long = 4136L
+
+    Private _streamrimselectedchannel As Integer
+    Private auxChannel As Integer
+    Private stopResult As Integer
+    Private channelCount As Integer
+    Private sampleRate As Integer
+    Private volumeLevel As Single
+    Private modelayout As Integer
+    Private displayMode As Integer
+    Private titleBuilder As System.Text.StringBuilder
+    Private artistBuilder As System.Text.StringBuilder
+    Private albumBuilder As System.Text.StringBuilder
+    Private trackBuilder As System.Text.StringBuilder
+    Private infoBuilder As System.Text.StringBuilder
+    Private Posx As Integer
+    Private Posy As Integer
+    Private Pass_x As Integer
+    Private Pass_y As Integer
+    Private Windowistomove As Boolean
+    Private bMouseSliderDown As Boolean
+    Private isLoading As Boolean
+    Private isSeeking As Boolean
+    Friend CurrentFilePath As String
+    Friend CurrentTrackIndex As Integer
+    Private lastTrackCount As Integer
+    Private lastPosition As Integer
+    Public EmbeddedHandle As Integer
+    Public EqualizerForm As VstPluginListForm
+    Private playlistReader As System.IO.StreamReader
+    Friend LoadPlaylistPath As String
+    Friend FilesToAdd As String()
+    Friend WorkerTask As String
+    Friend WithEvents KeyboardHook As SydeVex.Utils.KeyboardHook.KeyboardActivityHook
+    Private UpdatePlaylistThread As System.Threading.Thread
+    Private myThread As System.Threading.Thread
+    Private _isPlayingFile As Boolean
+    Private playlistIndex As Integer
+    Friend Const AddFilesCommand As String = "ADD_MULTIPLE_FILES_IN_PLAYLIST"
+    Friend Const LoadPlaylistCommand As String = "LOAD_PLAYLIST"
+    Private ThSearching As System.Threading.Thread
+    Private rgx As Global.ElvoVo.RegEx.rgx
+    Private rgx2 As Global.ElvoVo.RegEx.rgx2
+    Private rgx3 As Global.ElvoVo.RegEx.rgx3
+    Friend ResetSignal As System.Threading.AutoResetEvent
+    Friend WaitHandle As System.Threading.RegisteredWaitHandle
+    Friend IsAudioOpen As Boolean
+    Friend IsExiting As Boolean
+    Public PlayerState As PlayerState2
+    Public Shared PendingMessage As String
+    Private Shared lastIndex As Integer = -1
+#End Region
+
+#Region "Constructeur de la classe"
+    Public Event ActionRequested As ActionRequestedHandler
+    Public Event ValueRequested As ValueRequestedHandler
+    Public Event StateChanged As StateChangedHandler
+
+    Public Shared Sub InvokeChangeMainScreen(sAction As String)
+        PendingMessage = sAction
+        My.Forms.ScreenForm.ChangeScreen()
+    End Sub
+
+    Public Sub New()
+        ' Cet appel est requis par le concepteur Windows Form.
+        InitializeComponent()
+
+        rgx = New Global.ElvoVo.RegEx.rgx
+        rgx2 = New Global.ElvoVo.RegEx.rgx2
+        rgx3 = New Global.ElvoVo.RegEx.rgx3
+
+        Me.Show()
+
+        SetPaintStyles()
+
+        AddHandler TitleTimer.Tick, AddressOf Timer_Title_Tick
+        AddHandler TimeLabel.MouseUp, AddressOf LblTime_MouseUp
+        AddHandler TimeLabel.MouseMove, AddressOf LblTime_MouseMove
+        AddHandler PositionSlider.MouseUp, AddressOf PositionBar_MouseUp
+        AddHandler VolumeKnob.ValueChanged, AddressOf VolumeKnob_ValueChanged
+        AddHandler VolumeKnob.MouseWheel, AddressOf VolumeKnob_MouseWheel
+        AddHandler PlaylistDeleteButton.Click, AddressOf CmdPlaylistDeleteFiles_Click
+        AddHandler BalanceSlider.DoubleClick, AddressOf BalanceBar_DoubleClick
+        AddHandler FrequencySlider.DoubleClick, AddressOf FrequencyBar_DoubleClick
+        AddHandler FrequencySlider.MouseMove, AddressOf FrequencyBar_MouseMove
+        AddHandler FrequencyDefaultItem.Click, AddressOf MenuSubItemOptions_FrequencySlider_DefaultValue_Click
+        AddHandler PlayButton.Click, AddressOf BtnPlay_Click
+        AddHandler MenuButton.Click, AddressOf CmdMenu_Click
+        AddHandler PlaylistSaveButton.Click, AddressOf CmdPlaylistSave_Click
+        AddHandler PlaylistView.MouseDown, AddressOf LstPlayList_MouseDown
+        AddHandler PlaylistView.ItemMouseHover, AddressOf LstPlayList_ItemMouseHover
+        AddHandler PlaylistView.Resize, AddressOf LstPlayList_Resize
+        AddHandler PlaylistView.ColumnClick, AddressOf LstPlayList_ColumnClick
+        AddHandler PlaylistView.DoubleClick, AddressOf LstPlayList_DoubleClick
+        AddHandler ResizeLabel.MouseMove, AddressOf Lbl_Resize_MouseMove
+        AddHandler ResizeLabel.MouseDown, AddressOf Lbl_Resize_MouseDown
+        AddHandler Worker.RunWorkerCompleted, AddressOf Worker_RunWorkerCompleted
+        AddHandler PitchKeepCheckBox.CheckedChanged, AddressOf Chk_PitchKeep_CheckedChanged
+        AddHandler SoundfontItem.Click, AddressOf MenuItem_choose_soundfont_Click
+        AddHandler PlayItem.Click, AddressOf MenuPlaylistLire_Click
+        AddHandler InfosDetailsItem.Click, AddressOf MenuPlaylistInfosInformations_Click
+        AddHandler ExplorerItem.Click, AddressOf MenuPlaylistInfosExplorer_Click
+        AddHandler DebugInfoItem.Click, AddressOf MenuPlaylistInfosInfosdebug_Click
+        AddHandler ClearItem.Click, AddressOf MenuPlaylistVider_Click
+        AddHandler ValidateItem.Click, AddressOf MenuPlaylistOptionsValider_Click
+        AddHandler SearchBox.KeyPress, AddressOf txtSearch_KeyPress
+        AddHandler TimeKeepCheckBox.CheckedChanged, AddressOf Chk_TimeKeep_CheckedChanged
+        AddHandler ShowTooltipOnHoverItem.Click, AddressOf ShowTooltipOnHoverItem_Click
+        AddHandler ShowTooltipOnMiddleClickItem.Click, AddressOf ShowTooltipOnMiddleClickItem_Click
+        AddHandler SpeakerCountBox.SelectedValueChanged, AddressOf cbNbSpeakers_SelectedValueChanged
+    End Sub
+#End Region
+
+    Private Sub SetPaintStyles()
+        Me.SetStyle(ControlStyles.UserPaint, True)
+        Me.SetStyle(ControlStyles.AllPaintingInWmPaint, True)
+        Me.SetStyle(ControlStyles.OptimizedDoubleBuffer, True)
+        Me.SetStyle(ControlStyles.SupportsTransparentBackColor, False)
+        Me.SetStyle(ControlStyles.Opaque, True)
+        Me.SetStyle(ControlStyles.ResizeRedraw, True)
+        Me.UpdateStyles()
+    End Sub
+
+    Public Function QueryWindowValue(ByVal windowHandle As Long) As Long
+        Dim result As Integer = SendMessage(CInt(windowHandle), CInt(DurationQueryFlag), 0, 0)
+        If result <= 0 Then
+            result = lastTrackCount
+        Else
+            result += 1
+        End If
+        Return result
+    End Function
+
+#Region "Dessin des menus"
+    Public Shared Sub CustomDrawForm(ByVal strText As String, ByVal e As System.Windows.Forms.DrawItemEventArgs)
+        Dim rect As Rectangle
+        Dim fnt As Font
+        Dim txt As String = strText
+        fnt = New Font("Arial", 11.0F, FontStyle.Bold, GraphicsUnit.Pixel)
+        rect = e.Bounds
+
+        Select Case e.State
+            Case DrawItemState.Checked Or DrawItemState.NoAccelerator
+                e.Graphics.FillRectangle(Brushes.WhiteSmoke, rect)
+                e.Graphics.DrawString("√ " & vbTab & txt, fnt, Brushes.Black, e.Bounds.X, e.Bounds.Y)
+            Case DrawItemState.Disabled Or DrawItemState.Grayed Or DrawItemState.NoAccelerator
+                e.Graphics.FillRectangle(Brushes.Gray, rect)
+                e.Graphics.DrawString(txt & vbTab & "[indisponible]", fnt, Brushes.WhiteSmoke, e.Bounds.X, e.Bounds.Y)
+            Case DrawItemState.NoAccelerator Or DrawItemState.Selected
+                e.Graphics.FillRectangle(Brushes.CornflowerBlue, rect)
+                e.Graphics.DrawString(txt, fnt, Brushes.WhiteSmoke, e.Bounds.X, e.Bounds.Y)
+            Case DrawItemState.Checked Or DrawItemState.NoAccelerator Or DrawItemState.Selected
+                e.Graphics.FillRectangle(Brushes.WhiteSmoke, rect)
+                e.Graphics.DrawString("√" & vbTab & txt, fnt, Brushes.CornflowerBlue, e.Bounds.X, e.Bounds.Y)
+            Case DrawItemState.Disabled Or DrawItemState.Grayed Or DrawItemState.NoAccelerator Or DrawItemState.Selected
+                e.Graphics.FillRectangle(Brushes.Gray, rect)
+                e.Graphics.DrawString(txt & vbTab & "[indisponible]", fnt, Brushes.WhiteSmoke, e.Bounds.X, e.Bounds.Y)
+            Case Else
+                e.Graphics.FillRectangle(Brushes.Black, rect)
+                e.Graphics.DrawString(txt, fnt, Brushes.WhiteSmoke, e.Bounds.X, e.Bounds.Y)
+        End Select
+
+        txt = Nothing
+        fnt = Nothing
+        rect = Nothing
+    End Sub
+
+    Public Shared Sub MeasureForm(ByVal itemWidth As Integer, ByVal itemHeight As Integer, ByVal e As System.Windows.Forms.MeasureItemEventArgs)
+        e.ItemWidth = itemWidth
+        e.ItemHeight = itemHeight
+    End Sub
+#End Region
+
+    Private Sub MainWindow_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+        ForceExit("force")
+    End Sub
+
+    Private Sub CreateRGX_DLL()
+        Dim _compilerCompilerInfo As RegexCompilationInfo() = { _
+            New RegexCompilationInfo("\s{2,}", RegexOptions.Compiled, "rgx", "ElvoVo.RegEx", True), _
+             New RegexCompilationInfo("^[ \s]+|[ \s]+$", RegexOptions.Compiled, "rgx2", "ElvoVo.RegEx", True), _
+             New RegexCompilationInfo("(\s*#SEP#{1}\s*)+", RegexOptions.Compiled, "rgx3", "ElvoVo.RegEx", True)}
+
+        Try
+            Regex.CompileToAssembly(_compilerCompilerInfo, New System.Reflection.AssemblyName("ElvoVo.RegEx"))
+        Catch Ex As Exception
+
+        End Try
+    End Sub
+
+#Region "Shortcut"
+
+    Public Sub KeyboardHook_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles KeyboardHook.KeyDown
+        MainWindow_KeyDown(e, Me.ContainsFocus)
+    End Sub
+#End Region
+
+#Region "Form Closing"
+    Private Sub MainWindow_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+        stopResult = CInt(Bass.BASS_ChannelStop(_streamrimselectedchannel))
+        Bass.BASS_StreamFree(_streamrimselectedchannel)
+        Bass.BASS_Stop()
+        Bass.BASS_Free()
+        Dispose()
+    End Sub
+#End Region
+
+#Region "Detect file encoding into playlist"
+    Private Function DetectStreamEncoding(ByVal strFileName As String) As Encoding
+        Dim retourEncod As Encoding = Nothing
+
+        Dim fs As New FileStream(strFileName, FileMode.Open, FileAccess.Read, FileShare.Read)
+
+        Try
+            If fs.CanSeek Then
+
+                Dim bytSignature(4) As Byte
+                fs.Read(bytSignature, 0, 4)
+
+                If (bytSignature(0) = 239 And _
+                    bytSignature(1) = 187 And _
+                    bytSignature(2) = 191) Or _
+                    (bytSignature(0) = 255 And bytSignature(1) = 254) Or _
+                    (bytSignature(0) = 254 And bytSignature(1) = 255) Or _
+                    (bytSignature(0) = 0 And bytSignature(1) = 0 And bytSignature(2) = 254 And bytSignature(3) = 255) Then
+
+                    retourEncod = Encoding.Unicode
+
+                Else
+                    retourEncod = System.Text.Encoding.Default
+                End If
+                fs.Seek(0, SeekOrigin.Begin)
+            Else
+                retourEncod = System.Text.Encoding.ASCII
+            End If
+        Catch ex As Exception
+        Finally
+            fs.Close()
+            fs.Dispose()
+            fs = Nothing
+        End Try
+
+        Return retourEncod
+    End Function
+#End Region
+
+#Region "Form Closed"
+
+    Private Sub CmdQuitter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles QuitButton.Click
+        ForceExit("button")
+    End Sub
+
+    Private Sub CmdReduire_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MinimizeButton.Click
+        MinimizeWindow()
+    End Sub
+
+    Public Shared Function GetExtension(ByVal Strfilename As String) As String
+        Dim objFile As New System.IO.FileInfo(Strfilename)
+        Return objFile.Extension
+    End Function
+#End Region
+
+#Region "Main Form Position"
+
+    Private Sub DoPosWindow(ByRef pForm As Form)
+        Dim currentScreen As Screen = Screen.FromHandle(pForm.Handle) 'On determine sur quelle ecran est la playlist
+        Dim ecran As Integer = -1
+        Dim t, ecr As Integer
+        Dim ok As Boolean = currentScreen.Primary
+        Dim myscreens() As Screen = Screen.AllScreens
+        ecr = myscreens.GetUpperBound(0)
+
+        For t = 0 To ecr
+
+            If myscreens(t).Primary = ok Then
+                ecran = t
+                Exit For
+            End If
+        Next
+
+        If ecran <> -1 Then
+            If ecran = 1 Then
+                pForm.Left = myscreens(0).WorkingArea.Left + (myscreens(0).WorkingArea.Width - pForm.Width) / 2
+                pForm.Top = myscreens(0).WorkingArea.Top + (myscreens(0).WorkingArea.Height - pForm.Height) / 2
+            Else
+                pForm.Left = myscreens(1).WorkingArea.Left + (myscreens(1).WorkingArea.Width - pForm.Width) / 2
+                pForm.Top = myscreens(1).WorkingArea.Top + (myscreens(1).WorkingArea.Height - pForm.Height) / 2
+            End If
+        End If
+        t = 0
+        currentScreen = Nothing
+        ecran = Nothing
+        ok = Nothing
+        myscreens = Nothing
+        ecr = Nothing
+    End Sub
+#End Region
+
+#Region "A Propos"
+
+    Private Sub LAbout_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles AboutLink.LinkClicked
+        Dim Propos As New AboutForm
+        Propos.Show()
+    End Sub
+
+#End Region
+
+#Region "ToolTip"
+
+    Private Sub BalanceBar_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles BalanceSlider.MouseMove
+        S_LoadDelayedToolTip()
+    End Sub
+
+    Private Sub BalanceBar_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles BalanceSlider.MouseUp
+        S_LoadDelayedToolTip()
+    End Sub
+
+#End Region
+
+
+#Region "Deplacement du programme"
+
+    Private Sub TitlePanel_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TitleBand.MouseDown
+        Posx = e.X
+        Posy = e.Y
+    End Sub
+
+    Private Sub TitlePanel_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TitleBand.MouseMove
+        If Control.MouseButtons = MouseButtons.Left Then
+            Pass_x = e.X - Posx
+            Pass_y = e.Y - Posy
+            Me.Left = Me.Left + Pass_x
+            Me.Top = Me.Top + Pass_y
+            Windowistomove = True
+        End If
+    End Sub
+
+    Private Sub TitlePanel_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TitleBand.MouseUp
+        ctl_deplacement()
+    End Sub
+
+    Private Sub lbl_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles AppTitleLabel.MouseMove
+        If Control.MouseButtons = MouseButtons.Left Then
+            Pass_x = e.X - Posx
+            Pass_y = e.Y - Posy
+            Me.Left = Me.Left + Pass_x
+            Me.Top = Me.Top + Pass_y
+        End If
+    End Sub
+
+    Private Sub LblAppli_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles AppTitleLabel.MouseDown
+        Posx = e.X
+        Posy = e.Y
+    End Sub
+
+    Private Sub LblTime_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TimeLabel.MouseDown
+        Posx = e.X
+        Posy = e.Y
+    End Sub
+
+    Private Sub Lbl_Title_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TitleLabel.MouseDown
+        Posx = e.X
+        Posy = e.Y
+    End Sub
+
+    Private Sub Lbl_Title_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TitleLabel.MouseMove
+        If Control.MouseButtons = MouseButtons.Left Then
+            Pass_x = e.X - Posx
+            Pass_y = e.Y - Posy
+            Me.Left = Me.Left + Pass_x
+            Me.Top = Me.Top + Pass_y
+        End If
+    End Sub
+
+    Private Sub LblAppli_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles AppTitleLabel.MouseUp
+        ctl_deplacement()
+    End Sub
+
+    Private Sub Lbl_Title_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TitleLabel.MouseUp
+        ctl_deplacement()
+    End Sub
+
+    Private Sub ctl_deplacement()
+        If Me.Top < 35 Then
+            Me.Top = 1
+        End If
+        If Me.Bottom > Screen.FromControl(Me).Bounds.Height - 35 Then
+            Me.Top = Screen.FromControl(Me).Bounds.Height - Me.Height
+        End If
+        If Me.Left < 35 And Me.Left >= 0 Then
+            Me.Left = 1
+        End If
+        If Me.Left < -(Screen.FromControl(Me).Bounds.Width - 35) Then
+            Me.Left = -Screen.FromControl(Me).Bounds.Width
+        End If
+        If Me.Right > Screen.FromControl(Me).Bounds.Width - 35 Then
+            Me.Left = Screen.FromControl(Me).Bounds.Width - Me.Width
+        End If
+        If Me.Right > -35 And Me.Right <= 0 Then
+            Me.Left = -Me.Width
+        End If
+    End Sub
+
+#End Region
+
+#Region "Changer le layout du temps / Timecode"
+
+    Private Sub TimeLbl_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimeDisplay.Click
+        If modelayout = 1 Then
+            modelayout = 2
+        Else
+            modelayout = 1
+        End If
+    End Sub
+
+    Private Sub LblTime_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimeLabel.Click
+        If modelayout = 1 Then
+            modelayout = 2
+        Else
+            modelayout = 1
+        End If
+    End Sub
+
+#End Region
+
+#Region "Controles des evenements du slider de position"
+    Private Sub ControlBal_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles PositionSlider.KeyDown
+    End Sub
+
+    Private Sub PositionBar_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PositionSlider.MouseDown
+        bMouseSliderDown = True
+    End Sub
+
+#End Region
+
+#Region "Thread and Play from PlayList"
+
+    Friend Sub SLoadFilename(ByVal filename As String, Optional ByVal modePlaylist As Integer = 0)
+        Try
+            Try
+                If myThread IsNot Nothing Then
+                    If myThread.IsAlive Then
+                        PlayerState = PlayerState2.StopRequested
+                        myThread.Abort()
+                    End If
+                End If
+
+                Return
+            Catch eX As Exception
+
+            Finally
+                myThread = New System.Threading.Thread(AddressOf PlaySong)
+                myThread.Name = "Playing thread"
+                myThread.IsBackground = True
+                myThread.Start(filename & "|" & modePlaylist)
+            End Try
+        Catch outerEx As Exception
+
+        Finally
+        End Try
+    End Sub
+
+#End Region
+
+#Region "Etat du lecteur"
+    Public Sub ProcessPlayerState(ByVal state As PlayerState2)
+        Select Case state
+            Case PlayerState2.Playing
+
+            Case PlayerState2.StopRequested
+                StopPlayback()
+            Case PlayerState2.PauseRequested, PlayerState2.Paused, PlayerState2.ResumeRequested
+
+            Case PlayerState2.PreviousRequested
+                StopPlayback()
+                PlayerState = PlayerState2.Playing
+                play_next()
+            Case PlayerState2.NextRequested
+                StopPlayback()
+                PlayerState = PlayerState2.Playing
+                play_previous()
+        End Select
+    End Sub
+
+    Public Sub UpdatePlayerState(ByVal state As PlayerState2)
+        Select Case state
+            Case PlayerState2.PauseRequested
+                PlayerState = PlayerState2.Paused
+                TogglePause()
+            Case PlayerState2.Paused
+
+            Case PlayerState2.ResumeRequested
+                PlayerState = PlayerState2.Playing
+                TogglePause()
+        End Select
+    End Sub
+#End Region
+
+#Region "Evenements contre indesirables"
+
+    Private Sub BtnBrowse_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BrowseButton.Click
+        ShowFileMenu()
+    End Sub
+
+    Private Sub BtnPause_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PauseButton.Click
+        Select Case PlayerState
+            Case PlayerState2.Playing
+                PlayerState = PlayerState2.PauseRequested
+            Case PlayerState2.Paused
+                PlayerState = PlayerState2.ResumeRequested
+        End Select
+    End Sub
+
+    Private Sub BtnPlaylist_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PlaylistButton.Click
+        TogglePlaylist()
+    End Sub
+
+    Private Sub BtnStop_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles StopButton.Click
+        PlayerState = PlayerState2.StopRequested
+    End Sub
+
+    Private Sub Lbl_Title_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TitleLabel.DoubleClick
+        DoPosWindow()
+    End Sub
+
+    Private Sub LblTitle_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles AppTitleLabel.DoubleClick
+        DoPosWindow()
+    End Sub
+
+    Private Sub LblTime_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimeLabel.DoubleClick
+        DoPosWindow()
+        LblTime_Click(sender, e)
+    End Sub
+
+    Private Sub TitlePanel_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TitleBand.DoubleClick
+        DoPosWindow()
+    End Sub
+
+#End Region
+
+#Region "Draw des MenuItems du systray"
+
+    Private Sub MenuItemOptions_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles OptionsItem.DrawItem
+        CustomDrawForm("Options", e)
+    End Sub
+    Private Sub MenuItemOptions_MeasureItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MeasureItemEventArgs) Handles OptionsItem.MeasureItem
+        MeasureForm(200, 15, e)
+    End Sub
+
+    Private Sub MenuItemOpenFile_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles OpenFileItem.DrawItem
+        CustomDrawForm("Ouvrir un ou plusieurs fichiers", e)
+    End Sub
+    Private Sub MenuItemOpenFile_MeasureItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MeasureItemEventArgs) Handles OpenFileItem.MeasureItem
+        MeasureForm(200, 15, e)
+    End Sub
+
+    Private Sub MenuItemMiniToUp_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles MiniToUpItem.DrawItem
+        CustomDrawForm("Reduire en haut de l'écran", e)
+    End Sub
+    Private Sub MenuItemMiniToUp_MeasureItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MeasureItemEventArgs) Handles MiniToUpItem.MeasureItem
+        MeasureForm(200, 15, e)
+    End Sub
+
+    Private Sub MenuItemChangeScreen_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles ChangeScreenItem.DrawItem
+        CustomDrawForm("Changer d'écran", e)
+    End Sub
+    Private Sub MenuItemChangeScreen_MeasureItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MeasureItemEventArgs) Handles ChangeScreenItem.MeasureItem
+        MeasureForm(200, 15, e)
+    End Sub
+
+    Private Sub MenuItemQuitter_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles QuitItem.DrawItem
+        CustomDrawForm("Quitter", e)
+    End Sub
+    Private Sub MenuItemQuitter_MeasureItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MeasureItemEventArgs) Handles QuitItem.MeasureItem
+        MeasureForm(200, 15, e)
+    End Sub
+
+    Private Sub MenuSubItemOptions_AlwaysOnTop_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles AlwaysOnTopItem.DrawItem
+        CustomDrawForm("Toujours au premier plan", e)
+    End Sub
+    Private Sub MenuSubItemOptions_AlwaysOnTop_MeasureItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MeasureItemEventArgs) Handles AlwaysOnTopItem.MeasureItem
+        MeasureForm(200, 15, e)
+    End Sub
+
+    Private Sub MenuSubItemOptions_Options_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles OptionsMenuItem.DrawItem
+        CustomDrawForm("Configurer les options", e)
+    End Sub
+    Private Sub MenuSubItemOptions_Options_MeasureItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MeasureItemEventArgs) Handles OptionsMenuItem.MeasureItem
+        MeasureForm(200, 15, e)
+    End Sub
+
+    Private Sub MenuSubItemOptions_FrequencySlider_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles FrequencySliderItem.DrawItem
+        CustomDrawForm("Slider de fréquence", e)
+    End Sub
+    Private Sub MenuSubItemOptions_FrequencySlider_MeasureItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MeasureItemEventArgs) Handles FrequencySliderItem.MeasureItem
+        MeasureForm(200, 15, e)
+    End Sub
+
+    Private Sub MenuSubItemOptions_FrequencySlider_Afficher_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles FrequencyShowItem.DrawItem
+        CustomDrawForm("Visible", e)
+    End Sub
+    Private Sub MenuSubItemOptions_FrequencySlider_Afficher_MeasureItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MeasureItemEventArgs) Handles FrequencyShowItem.MeasureItem
+        MeasureForm(200, 15, e)
+    End Sub
+
+    Private Sub MenuSubItemOptions_FrequencySlider_DefaultValue_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles FrequencyDefaultItem.DrawItem
+        CustomDrawForm("Valeur par defaut", e)
+    End Sub
+    Private Sub MenuSubItemOptions_FrequencySlider_DefaultValue_MeasureItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MeasureItemEventArgs) Handles FrequencyDefaultItem.MeasureItem
+        MeasureForm(200, 15, e)
+    End Sub
+
+    Private Sub MenuSubItemOptions_SaveSettings_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs)
+        CustomDrawForm("Sauvegarder les options", e)
+    End Sub
+    Private Sub MenuSubItemOptions_SaveSettings_MeasureItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MeasureItemEventArgs)
+        MeasureForm(200, 15, e)
+    End Sub
+
+    Private Sub MenuSubItemOptions_Transparency_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles TransparencyItem.DrawItem
+        CustomDrawForm("Transparence", e)
+    End Sub
+    Private Sub MenuSubItemOptions_Transparency_MeasureItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MeasureItemEventArgs) Handles TransparencyItem.MeasureItem
+        MeasureForm(200, 15, e)
+    End Sub
+
+    Private Sub MenuSubItemOptions_Transparency_10_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles Transparency10Item.DrawItem
+        CustomDrawForm("10 %", e)
+    End Sub
+    Private Sub MenuSubItemOptions_Transparency_10_MeasureItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MeasureItemEventArgs) Handles Transparency10Item.MeasureItem
+        MeasureForm(200, 15, e)
+    End Sub
+
+    Private Sub MenuSubItemOptions_Transparency_20_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles Transparency20Item.DrawItem
+        CustomDrawForm("20 %", e)
+    End Sub
+    Private Sub MenuSubItemOptions_Transparency_20_MeasureItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MeasureItemEventArgs) Handles Transparency20Item.MeasureItem
+        MeasureForm(200, 15, e)
+    End Sub
+
+    Private Sub MenuSubItemOptions_Transparency_30_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles Transparency30Item.DrawItem
+        CustomDrawForm("30 %", e)
+    End Sub
+    Private Sub MenuSubItemOptions_Transparency_30_MeasureItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MeasureItemEventArgs) Handles Transparency30Item.MeasureItem
+        MeasureForm(200, 15, e)
+    End Sub
+
+    Private Sub MenuSubItemOptions_Transparency_40_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles Transparency40Item.DrawItem
+        CustomDrawForm("40 %", e)
+    End Sub
+    Private Sub MenuSubItemOptions_Transparency_40_MeasureItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MeasureItemEventArgs) Handles Transparency40Item.MeasureItem
+        MeasureForm(200, 15, e)
+    End Sub
+
+    Private Sub MenuSubItemOptions_Transparency_50_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles Transparency50Item.DrawItem
+        CustomDrawForm("50 %", e)
+    End Sub
+    Private Sub MenuSubItemOptions_Transparency_50_MeasureItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MeasureItemEventArgs) Handles Transparency50Item.MeasureItem
+        MeasureForm(200, 15, e)
+    End Sub
+
+    Private Sub MenuSubItemOptions_Transparency_60_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles Transparency60Item.DrawItem
+        CustomDrawForm("60 %", e)
+    End Sub
+    Private Sub MenuSubItemOptions_Transparency_60_MeasureItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MeasureItemEventArgs) Handles Transparency60Item.MeasureItem
+        MeasureForm(200, 15, e)
+    End Sub
+
+    Private Sub MenuSubItemOptions_Transparency_70_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles Transparency70Item.DrawItem
+        CustomDrawForm("70 %", e)
+    End Sub
+    Private Sub MenuSubItemOptions_Transparency_70_MeasureItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MeasureItemEventArgs) Handles Transparency70Item.MeasureItem
+        MeasureForm(200, 15, e)
+    End Sub
+
+    Private Sub MenuSubItemOptions_Transparency_80_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles Transparency80Item.DrawItem
+        CustomDrawForm("80 %", e)
+    End Sub
+    Private Sub MenuSubItemOptions_Transparency_80_MeasureItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MeasureItemEventArgs) Handles Transparency80Item.MeasureItem
+        MeasureForm(200, 15, e)
+    End Sub
+
+    Private Sub MenuSubItemOptions_Transparency_90_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles Transparency90Item.DrawItem
+        CustomDrawForm("90 %", e)
+    End Sub
+    Private Sub MenuSubItemOptions_Transparency_90_MeasureItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MeasureItemEventArgs) Handles Transparency90Item.MeasureItem
+        MeasureForm(200, 15, e)
+    End Sub
+
+    Private Sub MenuSubItemOptions_Transparency_100_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles Transparency100Item.DrawItem
+        CustomDrawForm("100 %", e)
+    End Sub
+    Private Sub MenuSubItemOptions_Transparency_100_MeasureItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MeasureItemEventArgs) Handles Transparency100Item.MeasureItem
+        MeasureForm(200, 15, e)
+    End Sub
+
+
+    Private Sub MenuItem_choose_soundfont_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles SoundfontItem.DrawItem
+        CustomDrawForm("Choisir la banque de son par défaut ...", e)
+    End Sub
+
+    Private Sub MenuItem_choose_soundfont_MeasureItem(ByVal sender As Object, ByVal e As System.Windows.Forms.MeasureItemEventArgs) Handles SoundfontItem.MeasureItem
+        MeasureForm(200, 15, e)
+    End Sub
+#End Region
+
+#Region "Click sur item du menu du systray"
+    Private Sub MenuItemMiniToUp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MiniToUpItem.Click
+        Dim t As Integer
+        Dim currentScreen As Screen = Screen.FromHandle(Me.Handle) 'On determine sur quelle ecran est la playlist
+        Left = currentScreen.WorkingArea.Left + (currentScreen.WorkingArea.Width - Me.Width) / 2
+        DoPosWindow()
+        Location = New Point(Me.Left, 0)
+        t = 0
+        currentScreen = Nothing
+    End Sub
+
+    Private Sub MenuItemOpenFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OpenFileItem.Click
+        ShowFileMenu()
+    End Sub
+
+    Private Sub MenuItemQuitter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles QuitItem.Click
+        ForceExit("menu")
+    End Sub
+
+    Private Sub MenuSubItemOptions_AlwaysOnTop_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AlwaysOnTopItem.Click
+        AlwaysOnTop()
+    End Sub
+
+    Private Sub MenuSubItemOptions_FrequencySlider_Afficher_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles FrequencyShowItem.Click
+        ToggleFrequencySlider()
+    End Sub
+
+    Private Sub MenuSubItemOptions_Options_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OptionsMenuItem.Click
+        Dim frm As Form = Nothing
+        Dim boolFind As Boolean = False
+        For Each frm In My.Application.OpenForms
+            If TypeOf frm Is OptionsForm Then
+                boolFind = True
+                Exit For
+            End If
+        Next
+
+        If boolFind = True Then
+            frm.Show()
+            frm.Focus()
+        Else
+            Dim options_frm As New OptionsForm(Me)
+            options_frm.Show()
+        End If
+        boolFind = Nothing
+    End Sub
+
+    Private Sub MenuSubItemOptions_Transparency_100_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Transparency100Item.Click
+        Me.Opacity = 1
+        My.Settings.GP2SettingGeneralOpacity = Me.Opacity
+    End Sub
+
+    Private Sub MenuSubItemOptions_Transparency_90_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Transparency90Item.Click
+        Me.Opacity = 0.9
+        My.Settings.GP2SettingGeneralOpacity = Me.Opacity
+    End Sub
+
+    Private Sub MenuSubItemOptions_Transparency_80_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Transparency80Item.Click
+        Me.Opacity = 0.8
+        My.Settings.GP2SettingGeneralOpacity = Me.Opacity
+    End Sub
+
+    Private Sub MenuSubItemOptions_Transparency_70_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Transparency70Item.Click
+        Me.Opacity = 0.7
+        My.Settings.GP2SettingGeneralOpacity = Me.Opacity
+    End Sub
+
+    Private Sub MenuSubItemOptions_Transparency_60_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Transparency60Item.Click
+        Me.Opacity = 0.6
+        My.Settings.GP2SettingGeneralOpacity = Me.Opacity
+    End Sub
+
+    Private Sub MenuSubItemOptions_Transparency_50_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Transparency50Item.Click
+        Me.Opacity = 0.5
+        My.Settings.GP2SettingGeneralOpacity = Me.Opacity
+    End Sub
+
+    Private Sub MenuSubItemOptions_Transparency_40_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Transparency40Item.Click
+        Me.Opacity = 0.4
+        My.Settings.GP2SettingGeneralOpacity = Me.Opacity
+    End Sub
+
+    Private Sub MenuSubItemOptions_Transparency_30_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Transparency30Item.Click
+        Me.Opacity = 0.3
+        My.Settings.GP2SettingGeneralOpacity = Me.Opacity
+    End Sub
+
+    Private Sub MenuSubItemOptions_Transparency_20_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Transparency20Item.Click
+        Me.Opacity = 0.2
+        My.Settings.GP2SettingGeneralOpacity = Me.Opacity
+    End Sub
+
+    Private Sub MenuSubItemOptions_Transparency_10_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Transparency10Item.Click
+        Me.Opacity = 0.1
+        My.Settings.GP2SettingGeneralOpacity = Me.Opacity
+    End Sub
+
+    Private Sub MenuItemChangeScreen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ChangeScreenItem.Click
+        DoPosWindow(Me)
+    End Sub
+
+    Private Sub Systray_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TrayIcon.DoubleClick
+        RestoreFromTray()
+    End Sub
+
+    Private Sub MainWindow_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+        If FormWindowState.Minimized = WindowState Then
+            Me.Hide()
+        End If
+    End Sub
+
+    Private Sub RemoveFiles_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        RemoveSelectedFiles()
+    End Sub
+
+    Private Sub OpenFiles_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        ShowFileMenu()
+    End Sub
+#End Region
+
+#Region "Drap and Drop Fichier"
+    Private Sub MainWindow_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then
+            e.Effect = DragDropEffects.All
+        Else
+            e.Effect = DragDropEffects.None
+        End If
+    End Sub
+
+    Private Sub MainWindow_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+        Dim dropedfile() As String = e.Data.GetData("FileDrop", False)
+        Me.AddFilesInPlaylist(dropedfile)
+    End Sub
+
+    Private Sub LstPlayList_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles PlaylistView.KeyDown
+        Select Case e.KeyCode
+            Case Keys.Delete
+                RemoveSelectedFiles()
+        End Select
+    End Sub
+
+    Private Sub LstPlayList_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) _
+            Handles PlaylistView.DragDrop
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then
+            Dim listFichierAdd As ArrayList
+            Dim rootDir As String
+            Dim curFiles As String()
+            Dim dropedfile() As String = e.Data.GetData("FileDrop", False)
+            listFichierAdd = New ArrayList
+            Dim tmpFileFind As String
+            Dim existingExtensions As String() = _
+            Split("*.mp1;*.mp2;*.mp3;*.wma;" _
+                  & "*.wav;*.ogg;*.aiff;*.m2a;" _
+                  & "*.mpa;*.m1a;*.swa;*.aif;" _
+                  & "*.mp3pro;*.mpc;*.mpp;*.mp+;" _
+                  & "*.ape;*.apl;*.aac;" _
+                  & "*.mp4;*.m4a;*.m4b;*.flac;" _
+                  & "*.ac3;*.ofr;*.ofs;*.spx;*.tta;*.wv;" _
+                  & "*.mo3;*.it;*.xm;*.s3m;*.mtm;*.mod;*.umx;" _
+                  & "*.mid;" _
+                  & "*.gp3;*.gp4;*.gp5;" _
+                  & "*.cda;" _
+                  & "*.avi;*.mpg;*.wmv" _
+                , ";")
+
+            For Each _path As String In dropedfile
+                rootDir = _path
+                If (System.IO.File.GetAttributes(rootDir) And System.IO.FileAttributes.Directory) = System.IO.FileAttributes.Directory Then
+                    For Each tmpFileExt As String In existingExtensions
+                        tmpFileFind = tmpFileExt
+                        curFiles = Directory.GetFiles(rootDir, tmpFileFind, SearchOption.AllDirectories)
+                        listFichierAdd.AddRange(curFiles)
+                    Next
+                Else
+                    listFichierAdd.Add(rootDir)
+                End If
+            Next
+
+            Me.AddFilesInPlaylist(listFichierAdd.ToArray(GetType(String)))
+
+            curFiles = Nothing
+            dropedfile = Nothing
+            listFichierAdd = Nothing
+            rootDir = Nothing
+            existingExtensions = Nothing
+            tmpFileFind = Nothing
+        End If
+    End Sub
+
+    Private Sub LstPlayList_DragEnter(ByVal sender As Object, ByVal e As DragEventArgs) Handles PlaylistView.DragEnter
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then
+            e.Effect = DragDropEffects.All
+        Else
+            e.Effect = DragDropEffects.None
+        End If
+    End Sub
+
+    Private Sub AddFilesInPlaylist(ByVal myTexts As String())
+        Dim t As Integer = 0
+        For t = 0 To myTexts.Length - 1
+            If GetExtension(myTexts(t)).ToLower = ".m3u" Then
+                LoadTunefromPlaylist(myTexts(t))
+
+            Else
+                Me.AddFilesTags(myTexts(t), False, Nothing)
+            End If
+        Next
+        AutoSavePlaylist()
+        t = Nothing
+    End Sub
+#End Region
+
+#Region "Add_Files_In_Playlist"
+
+#Region "Getting Bpm Infos"
+    Private Function AddFilesKHzBass(ByVal StrFilename As String) As Integer
+        Dim tmp_Handle_chan As Integer
+        If GetExtension(StrFilename).ToLower = ".wma" Then
+            tmp_Handle_chan = BassWma.BASS_WMA_StreamCreateFile(StrFilename, 0, 0, BASSStream.BASS_UNICODE Or BASSStream.BASS_STREAM_AUTOFREE)
+        ElseIf GetExtension(StrFilename).ToLower = ".mpc" Then
+            tmp_Handle_chan = BassMpc.BASS_MPC_StreamCreateFile(StrFilename, 0, 0, BASSStream.BASS_UNICODE Or BASSStream.BASS_STREAM_AUTOFREE)
+        Else
+            tmp_Handle_chan = Bass.BASS_StreamCreateFile(StrFilename, 0, 0, BASSStream.BASS_UNICODE Or BASSStream.BASS_STREAM_AUTOFREE)
+        End If
+        Dim Retour As Integer = CType((Bass.BASS_StreamGetFilePosition(tmp_Handle_chan, BASSStreamFilePosition.BASS_FILEPOS_END) / Bass.BASS_ChannelBytes2Seconds(tmp_Handle_chan, Bass.BASS_ChannelGetLength(tmp_Handle_chan)) / 125.0F), Integer)
+        Bass.BASS_StreamFree(tmp_Handle_chan)      '==> Mandatory
+        tmp_Handle_chan = Nothing
+        Return Retour
+    End Function
+
+    Private Function AddFilesKBpsDureeBass(ByVal StrFilename As String) As Integer
+        Dim tmp_Handle_chan As Integer
+        If GetExtension(StrFilename).ToLower = ".wma" Then
+            tmp_Handle_chan = BassWma.BASS_WMA_StreamCreateFile(StrFilename, 0, 0, BASSStream.BASS_UNICODE Or BASSStream.BASS_STREAM_AUTOFREE)
+        ElseIf GetExtension(StrFilename).ToLower = ".mpc" Then
+            tmp_Handle_chan = BassMpc.BASS_MPC_StreamCreateFile(StrFilename, 0, 0, BASSStream.BASS_UNICODE Or BASSStream.BASS_STREAM_AUTOFREE)
+        Else
+            tmp_Handle_chan = Bass.BASS_StreamCreateFile(StrFilename, 0, 0, BASSStream.BASS_UNICODE Or BASSStream.BASS_STREAM_AUTOFREE)
+        End If
+        Dim Retour As Integer = CType((Bass.BASS_StreamGetFilePosition(tmp_Handle_chan, BASSStreamFilePosition.BASS_FILEPOS_END) / Bass.BASS_ChannelBytes2Seconds(tmp_Handle_chan, Bass.BASS_ChannelGetLength(tmp_Handle_chan)) / 128.0F), Integer)
+        Bass.BASS_StreamFree(tmp_Handle_chan)      '==> Mandatory
+        tmp_Handle_chan = Nothing
+        Return Retour
+    End Function
+
+    ''' <summary>
+    ''' Recuperation de Frequence de bande Bass
+    ''' </summary>
+    ''' <param name="StrFilename">Fichier a analyser</param>
+    Private Function AddFilesKHzBapsDureeBass(ByVal StrFilename As String) As Integer
+        'Creation du stream
+        Dim tmp_Handle_chan As Integer
+        Dim tmp_freq As Integer
+        If GetExtension(StrFilename).ToLower = ".wma" Then
+            tmp_Handle_chan = BassWma.BASS_WMA_StreamCreateFile(StrFilename, 0, 0, BASSStream.BASS_UNICODE Or BASSStream.BASS_STREAM_AUTOFREE)
+            Bass.BASS_ChannelGetAttributes(tmp_Handle_chan, tmp_freq, Nothing, Nothing)
+        ElseIf GetExtension(StrFilename).ToLower = ".mpc" Then
+            tmp_Handle_chan = BassMpc.BASS_MPC_StreamCreateFile(StrFilename, 0, 0, BASSStream.BASS_UNICODE Or BASSStream.BASS_STREAM_AUTOFREE)
+            Bass.BASS_ChannelGetAttributes(tmp_Handle_chan, tmp_freq, Nothing, Nothing)
+        Else
+            tmp_Handle_chan = Bass.BASS_StreamCreateFile(StrFilename, 0, 0, BASSStream.BASS_UNICODE Or BASSStream.BASS_STREAM_AUTOFREE)
+            Bass.BASS_ChannelGetAttributes(tmp_Handle_chan, tmp_freq, Nothing, Nothing)
+        End If
+
+        If tmp_freq = 0 Then
+            tmp_freq = 44100
+        End If
+
+        Bass.BASS_StreamFree(tmp_Handle_chan)      '==> Mandatory
+        tmp_Handle_chan = Nothing
+        Return tmp_freq
+    End Function
+
+    Private Function AddFilesKHzBapsDureeBass_ex(ByVal StrFilename As String, ByVal tmp_handle_chan As Integer) As Integer
+        Dim hStream As Integer = tmp_handle_chan
+        Dim tmp_freq As Integer
+
+        Bass.BASS_ChannelGetAttributes(hStream, tmp_freq, Nothing, Nothing)
+
+        If tmp_freq = 0 Then
+            tmp_freq = 44100
+        End If
+
+        Return tmp_freq
+    End Function
+#End Region
+
+    Public Shared Sub ShowTrackInfo(ByVal Strfilename As String)
+        Dim RuntimeInfos As New MainForm(Strfilename)
+        RuntimeInfos.Show()
+    End Sub
+
+    Overloads Shared Sub GetTagBassFromFile(ByVal strFileName As String, ByRef arrtagsplayer() As String)
+        Dim Extension_tmp As String
+        Try
+            Extension_tmp = GetExtension(strFileName).ToLower
+
+            If ".gp3|.gp4|.gp5".Contains(Extension_tmp) Then
+                Extension_tmp = Nothing
+
+                Dim tmpGPMDWrapper As New GPMiDWrapper.GPMiDWrapper(strFileName)
+                If GPMiDWrapper.GPMiDWrapper.IsLoaded = True Then
+                    arrtagsplayer(0) = 0
+                    arrtagsplayer(1) = tmpGPMDWrapper.GetAuthor
+                    arrtagsplayer(2) = tmpGPMDWrapper.GetAlbum
+                    arrtagsplayer(3) = tmpGPMDWrapper.GetTitle
+                    arrtagsplayer(4) = strFileName
+                    GPMiDWrapper.GPMiDWrapper.Unload()
+                Else
+                    arrtagsplayer(0) = 0
+                    arrtagsplayer(1) = "<Unsupported"
+                    arrtagsplayer(2) = "Guitar Pro file>"
+                    arrtagsplayer(3) = ""
+                    arrtagsplayer(4) = strFileName
+                End If
+
+                tmpGPMDWrapper = Nothing
+            Else
+                Extension_tmp = Nothing
+
+                Dim Tmp_Handle_chan As Integer
+                Dim MyTag As New TAG_INFO
+                Tmp_Handle_chan = Bass.BASS_StreamCreateFile(strFileName, 0, 0, BASSStream.BASS_STREAM_DECODE)
+                BassTags.BASS_TAG_GetFromFile(Tmp_Handle_chan, MyTag)
+
+                Bass.BASS_StreamFree(Tmp_Handle_chan)      '==> Mandatory
+                Tmp_Handle_chan = Nothing
+
+                If Not MyTag Is Nothing Then
+                    arrtagsplayer(0) = MyTag.track.ToString
+                    arrtagsplayer(1) = MyTag.artist.ToString()
+                    arrtagsplayer(2) = MyTag.album.ToString()
+                    arrtagsplayer(3) = MyTag.title.ToString
+                    arrtagsplayer(4) = strFileName
+
+                    MyTag = Nothing
+                Else
+                    arrtagsplayer(0) = ""
+                    arrtagsplayer(1) = ""
+                    arrtagsplayer(2) = ""
+                    arrtagsplayer(3) = ""
+                    arrtagsplayer(4) = strFileName
+                End If
+            End If
+
+        Catch ex As Exception
+            arrtagsplayer(0) = "0"
+            arrtagsplayer(1) = "Unknown Artist"
+            arrtagsplayer(2) = "Unknown Album"
+            arrtagsplayer(3) = "Unknown Title"
+            arrtagsplayer(4) = strFileName
+        End Try
+
+        Extension_tmp = Nothing
+    End Sub
+
+    Friend Sub refreshplaylist(ByVal lw As ListView, ByVal min As Integer, ByVal max As Integer)
+        Dim infofiles As FileInfo
+        Dim mystringtemp() As String, i As Integer, intTrackNumber As Integer, strMask As String, strCustomMask As String
+        Dim maxindice As Integer
+
+        ReDim mystringtemp(4)
+        maxindice = max + min + 50
+        strCustomMask = My.Settings.GP2SettingPlaylistDisplayMaskSep
+
+        Try
+            If maxindice >= lw.Items.Count Then
+                maxindice = lw.Items.Count - 1
+            End If
+
+            For i = max To maxindice
+
+                GetTagBassFromFile(lw.Items(i).SubItems(0).Text, mystringtemp)
+                If Not IsNumeric(mystringtemp(0)) Then
+                    intTrackNumber = 0
+                Else
+                    intTrackNumber = Convert.ToInt32(mystringtemp(0))
+                End If
+
+                If intTrackNumber < 10 Then
+                    mystringtemp(0) = "0" & intTrackNumber.ToString
+                Else
+                    mystringtemp(0) = intTrackNumber.ToString
+                End If
+
+                strMask = My.Settings.GP2SettingPlaylistDisplayMask
+
+                If (mystringtemp(1).Length + mystringtemp(2).Length + mystringtemp(3).Length) = 0 Then
+                    mystringtemp(3) = New System.IO.FileInfo(mystringtemp(4)).Name
+                End If
+
+                strMask = Replace(strMask, "<NUM>", lw.Items(i).Index + 1)
+                strMask = Replace(strMask, "<TRACK>", rgx2.Replace(mystringtemp(0), ""))
+                strMask = Replace(strMask, "<ARTIST>", rgx2.Replace(mystringtemp(1), ""))
+                strMask = Replace(strMask, "<ALBUM>", rgx2.Replace(mystringtemp(2), ""))
+                strMask = Replace(strMask, "<TITLE>", rgx2.Replace(mystringtemp(3), ""))
+                strMask = Replace(strMask, "<SEP>", "#SEP#")
+
+                strMask = rgx.Replace(strMask, " ")
+                strMask = rgx3.Replace(strMask, " #SEP# ")
+                strMask = Replace(strMask, "#SEP#", strCustomMask)
+                lw.Items(i).SubItems(1).Text = strMask
+            Next
+
+        Catch ex As Exception
+        Finally
+        End Try
+
+        If mystringtemp Is Nothing = False Then
+            System.Array.Clear(mystringtemp, 0, mystringtemp.Length)
+        End If
+
+        mystringtemp = Nothing
+        intTrackNumber = Nothing
+        strMask = Nothing
+        infofiles = Nothing
+        i = Nothing
+        strCustomMask = Nothing
+    End Sub
+#End Region
+
+    Private Sub CmdPlaylistAddFiles_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PlaylistAddFilesButton.Click
+        ShowFileMenu()
+    End Sub
+
+#Region "Evenement sur bouton playlist"
+    Private Sub CmdPlaylistNext_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PlaylistNextButton.Click
+        PlayerState = PlayerState2.PreviousRequested
+        If myThread Is Nothing OrElse Not myThread.IsAlive Then
+            play_next()
+        End If
+    End Sub
+
+    Private Sub CmdPlaylistPrevious_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PlaylistPreviousButton.Click
+        PlayerState = PlayerState2.NextRequested
+        If myThread Is Nothing OrElse Not myThread.IsAlive Then
+            play_previous()
+        End If
+    End Sub
+#End Region
+
+    Private Sub BtnFX_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles FxButton.Click
+        If EmbeddedHandle = 0 Then
+            EqualizerForm = New VstPluginListForm(_streamrimselectedchannel, CInt(Me.Handle))
+            EmbeddedHandle = CInt(EqualizerForm.Handle)
+            EqualizerForm.Show()
+        Else
+            Control.FromHandle(CType(EmbeddedHandle, IntPtr)).Show()
+            Control.FromHandle(CType(EmbeddedHandle, IntPtr)).Focus()
+        End If
+    End Sub
+
+    Private Sub Worker_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles Worker.DoWork
+        Dim bgw As BackgroundWorker = CType(sender, BackgroundWorker)
+        If Not bgw.CancellationPending Then
+            Select Case WorkerTask
+                Case LoadPlaylistCommand
+                    LoadTunefromPlaylist(LoadPlaylistPath)
+                Case AddFilesCommand
+                    Me.AddFilesInPlaylist(FilesToAdd)
+            End Select
+        End If
+        bgw = Nothing
+    End Sub
+
+    Private Sub RefreshPluginForms()
+        Dim pluginForm As VstPluginForm
+        Dim openForms As FormCollection = My.Application.OpenForms
+        Dim frm As Form
+        For Each frm In openForms
+            If TypeOf frm Is VstPluginForm Then
+                pluginForm = DirectCast(frm, VstPluginForm)
+                pluginForm.RefreshDisplay()
+            End If
+        Next
+        frm = Nothing
+        pluginForm = Nothing
+        openForms = Nothing
+    End Sub
+
+    Private Sub LstPlayList_LVScrollEvent(ByVal sender As Object, ByVal e As System.EventArgs) Handles PlaylistView.LVScrollEvent
+        Try
+            If UpdatePlaylistThread IsNot Nothing AndAlso UpdatePlaylistThread.IsAlive Then
+                UpdatePlaylistThread.Abort()
+            End If
+            UpdatePlaylistThread = New System.Threading.Thread(AddressOf UpdateVisiblePlaylist)
+            UpdatePlaylistThread.Name = "Updating playlist"
+            UpdatePlaylistThread.IsBackground = True
+            UpdatePlaylistThread.Start()
+        Catch eX As Exception
+
+        End Try
+    End Sub
+
+    Private Sub AddFileWorker_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs)
+        Me.AddFilesTags(CStr(e.Argument), False, Nothing)
+    End Sub
+
+    Private Sub CmdPlaylistSearch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PlaylistSearchButton.Click
+        My.Forms.PlaylistSearchForm.Show()
+    End Sub
+
+    Private Sub Chk_ReversePlay_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReversePlayCheckBox.CheckedChanged
+        If _isPlayingFile And Not (_streamrimselectedchannel = 0) Then
+            SLoadFilename(CurrentFilePath, CInt(Bass.BASS_ChannelGetPosition(_streamrimselectedchannel)))
+        End If
+    End Sub
+
+    Private Sub AutoSavePlaylist()
+        If Not File.Exists(Application.StartupPath & "\saved_playlists\") Then
+            Directory.CreateDirectory(Application.StartupPath & "\saved_playlists\")
+        End If
+
+        Dim stream As New FileStream(Application.StartupPath & "\saved_playlists\" & "load" & ".m3u", FileMode.Create)
+
+        SavePlayListtoM3U(stream)
+
+        stream.Close()
+    End Sub
+
+    Private Sub LstPlayList_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles PlaylistView.SelectedIndexChanged
+
+    End Sub
+
+    Private Sub MenuPlaylistSupprimer_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DeleteItem.Click
+        RemoveSelectedFiles()
+    End Sub
+
+    Private Sub MenuPlaylistAjouterFichiers_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AddFilesItem.Click
+        ShowFileMenu()
+    End Sub
+
+    Private Sub MenuPlaylistOptionsAidemasques_Click(ByVal sender As Object, ByVal e As EventArgs) Handles HideItem.Click
+        MsgBox("Dans la zone de texte, écrivez le format d'affichage de la playlist comme vous voudriez le voir." & vbCrLf & vbCrLf & _
+               "Les mots suivants seront remplacés par leurs valeurs respectives :" & vbCrLf & vbCrLf & _
+               "<NUM>" & vbTab & vbTab & ": Position dans la playlist" & vbCrLf & _
+               "<TRACK>" & vbTab & ": Numéro de la piste" & vbCrLf & _
+               "<ARTIST>" & vbTab & ": Nom de l'artiste" & vbCrLf & _
+               "<ALBUM>" & vbTab & ": Nom de l'album" & vbCrLf & _
+               "<TITLE>" & vbTab & vbTab & ": Titre de la musique" & vbCrLf & _
+               "<SEP>" & vbTab & vbTab & ": Séparateur" & vbCrLf & vbCrLf & _
+               "Exemple de masque : <NUM> <SEP> <TRACK> <SEP> <ARTIST>" & _
+               " <SEP> <ALBUM> <SEP> <TITLE>", MsgBoxStyle.OkOnly)
+    End Sub
+
+    Private Sub txtSearch_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles SearchBox.KeyDown
+        If e.KeyCode = Keys.F3 Then
+            e.Handled = True
+            Try
+                ThSearching.Abort()
+                ThSearching = Nothing
+                ThSearching = New System.Threading.Thread(AddressOf SearchFromListBoxFile)
+                ThSearching.Name = "Internal searching thread"
+                ThSearching.SetApartmentState(Threading.ApartmentState.STA)
+                ThSearching.IsBackground = True
+                ThSearching.Start()
+
+            Catch eX As Exception
+
+            Finally
+            End Try
+        End If
+    End Sub
+
+    Private Sub txtSearch_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles SearchBox.TextChanged
+        Try
+            ThSearching.Abort()
+            ThSearching = Nothing
+            ThSearching = New System.Threading.Thread(AddressOf SearchFromListBox)
+            ThSearching.Name = "Internal searching thread"
+            ThSearching.SetApartmentState(Threading.ApartmentState.STA)
+            ThSearching.IsBackground = True
+            ThSearching.Start()
+
+        Catch eX As Exception
+
+        Finally
+        End Try
+    End Sub
+
+    Private Sub MenuPlaylistAjouterRepertoire_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AddDirectoryItem.Click
+        Dim frm As Form = Nothing
+        Dim boolFind As Boolean = False
+        For Each frm In My.Application.OpenForms
+            If TypeOf frm Is FolderScanForm Then
+                boolFind = True
+                Exit For
+            End If
+        Next
+
+        If boolFind = True Then
+            frm.Show()
+            frm.Focus()
+        Else
+            Dim scan_frm As New FolderScanForm()
+            scan_frm.Show()
+        End If
+        boolFind = Nothing
+
+    End Sub
+
+    Private Sub btnSearchNext_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SearchNextButton.Click
+        Try
+            ThSearching.Abort()
+            ThSearching = Nothing
+            ThSearching = New System.Threading.Thread(AddressOf SearchFromListBoxFile)
+            ThSearching.Name = "Internal searching thread"
+            ThSearching.SetApartmentState(Threading.ApartmentState.STA)
+            ThSearching.IsBackground = True
+            ThSearching.Start()
+
+        Catch eX As Exception
+
+        Finally
+        End Try
+    End Sub
+
+    Friend Sub WaitMilliseconds(ByVal milliseconds As Long)
+        Dim TickCount As Double = System.Environment.TickCount + milliseconds
+        Do Until System.Environment.TickCount >= TickCount
+            System.Threading.Thread.Sleep(1)
+            System.Windows.Forms.Application.DoEvents()
+        Loop
+    End Sub
+
+
+    Private Sub MenuPlaylistRechercherLesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SearchOptionsItem.Click
+        ShowConfigBoxForSearch(Me)
+    End Sub
+
+    Private Sub BGWorker_DoWork(sender As Object, e As DoWorkEventArgs)
+
+    End Sub
+
+    Private Sub BGWorker_ProgressChanged(sender As Object, e As ProgressChangedEventArgs)
+
+    End Sub
+
+    Private Sub BGWorker_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs)
+
+    End Sub
+
+    Public Delegate Sub ActionRequestedHandler(ByVal Action As PlayerState2)
+    Public Delegate Sub ValueRequestedHandler(ByVal value As Integer, ByVal action As PlayerState2)
+    Public Delegate Sub StateChangedHandler(ByVal Action As PlayerState2)
+
+    Public Enum PlayerState2 As Integer
+        Playing = 1
+        StopRequested = 2
+        PauseRequested = 4
+        Paused = 8
+        ResumeRequested = 16
+        PreviousRequested = 32
+        NextRequested = 64
+    End Enum
+End Class
+End Namespace
