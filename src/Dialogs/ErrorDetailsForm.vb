@@ -50,6 +50,29 @@ Partial Public Class ErrorDetailsForm
         AddHandler Me.Load, AddressOf pg
     End Sub
 
+    Private Sub pg(ByVal sender As Object, ByVal e As System.EventArgs)
+        DescriptionLabel.Text = _FileNotFound
+        ReasonLabel.Text = "Code d'erreur : " & _ErrDescription
+        PathTextBox.Text = _Correction
+    End Sub
+
+    Private Sub BrowseButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BrowseButton.Click
+        If BrowseFileDialog.ShowDialog() = DialogResult.OK Then PathTextBox.Text = BrowseFileDialog.FileName
+    End Sub
+
+    ''' <summary>
+    ''' Applies the chosen radio to the playlist row: Correct sets its path, Delete removes it, Lazy
+    ''' leaves it.
+    ''' </summary>
+    Private Sub OkButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OkButton.Click
+        If CorrectRadioButton.Checked Then
+            _ParentListviewItem.SubItems(0).Text = PathTextBox.Text
+        ElseIf DeleteRadioButton.Checked Then
+            _ParentListviewItem.Remove()
+        End If
+        Me.Close()
+    End Sub
+
     ''' <summary>
     ''' Maps an error code to a French message. Any code other than the two known ones gets the
     ''' generic default text.

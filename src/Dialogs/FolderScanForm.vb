@@ -37,6 +37,27 @@ Public Class FolderScanForm
     End Sub
 
     Private Sub FolderScanForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        PatternComboBox.SelectedIndex = 0
+    End Sub
+
+    Private Sub BrowseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If FolderBrowser.ShowDialog() = DialogResult.OK Then SelectedDirTextBox.Text = FolderBrowser.SelectedPath
+    End Sub
+
+    ''' <summary>
+    ''' Hands the folder's files that match the chosen pattern (";"-separated) to the main window's
+    ''' worker, which adds them to the playlist.
+    ''' </summary>
+    Private Sub OkButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim pattern As String = If(CustomPatternRadio.Checked, CustomPatternTextBox.Text, PatternComboBox.Text)
+        _selectedPaths.Clear()
+        For Each p As String In pattern.Split(";"c)
+            _selectedPaths.AddRange(IO.Directory.GetFiles(SelectedDirTextBox.Text, p.Trim, If(IncludeSubdirsCheckBox.Checked, IO.SearchOption.AllDirectories, IO.SearchOption.TopDirectoryOnly)))
+        Next
+        My.Forms.MainWindow.FilesToAdd = CType(_selectedPaths.ToArray(GetType(String)), String())
+        My.Forms.MainWindow.WorkerTask = MainWindow.AddFilesCommand
+        If Not My.Forms.MainWindow.Worker.IsBusy Then My.Forms.MainWindow.Worker.RunWorkerAsync()
+        If Not KeepOpenCheckBox.Checked Then Me.Close()
     End Sub
 
 #End Region

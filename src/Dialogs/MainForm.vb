@@ -54,6 +54,33 @@ Namespace Dialogs
             Me.Text = Me.Text & " - " & Me.fichiervideo
         End Sub
 
+        Private Sub Initialisation()
+            VideoPlayer.URL = fichiervideo
+            ' The state change of this first play is raised before New adds the handler.
+            VideoPlayer_PlayStateChange(VideoPlayer, New AxWMPLib._WMPOCXEvents_PlayStateChangeEvent(VideoPlayer.playState))
+        End Sub
+
+        Private Sub MainForm_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
+            VideoPlayer.Ctlcontrols.stop()
+        End Sub
+
+        Private Sub HelpMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+            MsgBox("Cette fenêtre lit le fichier indiqué dans son titre." + ControlChars.CrLf + _
+                   "Le menu Lecture montre l'état de la lecture ; Fichier > Quitter ferme la fenêtre.", MsgBoxStyle.Information, "Aide")
+        End Sub
+
+        ''' <summary>
+        ''' Shows the player's new state in the Playback menu; the title is left as it is.
+        ''' </summary>
+        Private Sub VideoPlayer_PlayStateChange(ByVal sender As Object, ByVal e As AxWMPLib._WMPOCXEvents_PlayStateChangeEvent)
+            Select Case e.newState
+                Case 1 : PlaybackMenuItem.Text = "&Lecture : arrêtée"
+                Case 2 : PlaybackMenuItem.Text = "&Lecture : en pause"
+                Case 3 : PlaybackMenuItem.Text = "&Lecture : en cours"
+                Case Else : PlaybackMenuItem.Text = "&Lecture"
+            End Select
+        End Sub
+
         Private Sub ExitMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitMenuItem.Click
             Me.Close()
         End Sub

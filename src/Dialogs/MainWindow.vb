@@ -69,6 +69,7 @@ Public Class MainWindow
     Public PlayerState As PlayerState2
     Public Shared PendingMessage As String
     Private Shared lastIndex As Integer = -1
+    Private sortMode As String = "Asc"
 #End Region
 
 #Region "Constructeur de la classe"
@@ -78,7 +79,7 @@ Public Class MainWindow
 
     Public Shared Sub InvokeChangeMainScreen(sAction As String)
         PendingMessage = sAction
-        My.Forms.ScreenForm.ChangeScreen()
+        My.Forms.MainWindow.ChangeScreen()
     End Sub
 
     Public Sub New()
@@ -128,6 +129,10 @@ Public Class MainWindow
         AddHandler ShowTooltipOnHoverItem.Click, AddressOf ShowTooltipOnHoverItem_Click
         AddHandler ShowTooltipOnMiddleClickItem.Click, AddressOf ShowTooltipOnMiddleClickItem_Click
         AddHandler SpeakerCountBox.SelectedValueChanged, AddressOf cbNbSpeakers_SelectedValueChanged
+        AddHandler Me.FormClosing, AddressOf MainWindow_FormClosing
+        AddHandler Me.Resize, AddressOf MainWindow_Resize
+        AddHandler Me.DragEnter, AddressOf MainWindow_DragEnter
+        AddHandler Me.DragDrop, AddressOf MainWindow_DragDrop
     End Sub
 #End Region
 
@@ -140,6 +145,137 @@ Public Class MainWindow
         Me.SetStyle(ControlStyles.ResizeRedraw, True)
         Me.UpdateStyles()
     End Sub
+
+#Region "Demarrage et apparence"
+    Private Sub MainWindow_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        IsAudioOpen = Bass.BASS_Init(-1, 44100, BASSInit.BASS_DEVICE_DEFAULT, Me.Handle)
+        KeyboardHook = New SydeVex.Utils.KeyboardHook.KeyboardActivityHook()
+        ApplySettings()
+        LoadLabel.Visible = True
+        LoadPlaylistPath = Application.StartupPath & "\saved_playlists\load.m3u"
+        WorkerTask = LoadPlaylistCommand
+        Worker.RunWorkerAsync()
+    End Sub
+
+    ''' <summary>
+    ''' Applies the saved settings: window options, playlist options and the appearance colours
+    ''' that the Options pages edit.
+    ''' </summary>
+    Friend Sub ApplySettings()
+        With My.Settings
+            Me.Opacity = .GP2SettingGeneralOpacity
+            Me.TopMost = .GP2SettingGeneralAlwaysOnTop
+            AlwaysOnTopItem.Checked = Me.TopMost
+            FrequencySlider.Visible = .GP2SettingGeneralDisplayFrequencyBar
+            FrequencyShowItem.Checked = FrequencySlider.Visible
+            ShowTooltipOnHoverItem.Checked = .GP2SettingPlaylistDisplayPlaylistItemTooltipHover
+            ShowTooltipOnMiddleClickItem.Checked = .GP2SettingPlaylistDisplayPlaylistItemTooltipMiddleClick
+            SpeakerCountBox.SelectedIndex = Math.Max(0, SpeakerCountBox.FindStringExact(.GP2SettingGeneralCustomNbSpeakers))
+            MaskValueBox.Text = .GP2SettingPlaylistDisplayMask
+            SeparatorValueBox.Text = .GP2SettingPlaylistDisplayMaskSep
+
+            BackPanel.BackColor = .GP2SettingAppearanceGeneralColorBorder
+            FrontPanel.BackColor = .GP2SettingAppearanceGeneralColorBack1
+            CommandPanel.BackColor = .GP2SettingAppearanceGeneralColorBack2
+            FirstAccentColor.Color = .GP2SettingAppearanceTitleBarColorBack1
+            SecondAccentColor.Color = .GP2SettingAppearanceTitleBarColorBack2
+            ThirdAccentColor.Color = .GP2SettingAppearanceTitleBarColorBack3
+            AppTitleLabel.ForeColor = .GP2SettingAppearanceTitleBarColorText
+            TitleLabel.ForeColor = .GP2SettingAppearanceTitleBarColorText
+            TimeLabel.ForeColor = .GP2SettingAppearanceTitleBarColorTime
+            For Each meter As VerticalProgressBar.VerticalProgressBar In New VerticalProgressBar.VerticalProgressBar() {MiniLeftMeter, MiniRightMeter}
+                meter.BackColor = .GP2SettingAppearanceTitleBarVBar1
+                meter.ForeColor = .GP2SettingAppearanceTitleBarVBar2
+            Next
+
+            FrequencySlider.ForeColor = .GP2SettingAppearanceMainFrequencyBarColorFore
+            FrequencySlider.InactiveLedColor = .GP2SettingAppearanceMainFrequencyBarColorInactiveLed
+            FrequencySlider.ActiveLedColor = .GP2SettingAppearanceMainFrequencyBarColorActiveLed
+            FrequencySlider.StartColor = .GP2SettingAppearanceMainFrequencyBarColorStart
+            FrequencySlider.EndColor = .GP2SettingAppearanceMainFrequencyBarColorEnd
+            BalanceSlider.ForeColor = .GP2SettingAppearanceMainBalanceBarColorFore
+            BalanceSlider.InactiveLedColor = .GP2SettingAppearanceMainBalanceBarColorInactiveLed
+            BalanceSlider.ActiveLedColor = .GP2SettingAppearanceMainBalanceBarColorActiveLed
+            PositionSlider.StartColor = .GP2SettingAppearanceMainPositionBarColorStart
+            PositionSlider.EndColor = .GP2SettingAppearanceMainPositionBarColorEnd
+            AboutLink.LinkColor = .GP2SettingAppearanceMainAboutColorText
+            AboutLink.ActiveLinkColor = .GP2SettingAppearanceMainAboutColorActiveText
+            TagDisplay.BackColor = .GP2SettingAppearanceMainMatrixColorBack
+            TagDisplay.ForeColor = .GP2SettingAppearanceMainMatrixColorText
+            For Each led As NineRays.Win.Widgets.DigitalLED In New NineRays.Win.Widgets.DigitalLED() {TimeDisplay, RatesDisplay}
+                led.BackColor = .GP2SettingAppearanceMainDigitsColorBack
+                led.InactiveColor = .GP2SettingAppearanceMainDigitsColorInactive
+                led.ActiveColor = .GP2SettingAppearanceMainDigitsColorActive
+            Next
+            FxButton.BackColor = .GP2SettingAppearanceMainBtnFXColorBack
+            FxButton.ForeColor = .GP2SettingAppearanceMainBtnFxColorText
+            For Each box As CheckBox In New CheckBox() {ReversePlayCheckBox, PitchKeepCheckBox, TimeKeepCheckBox}
+                box.BackColor = .GP2SettingAppearanceMainChkColorBack
+                box.ForeColor = .GP2SettingAppearanceMainChkColorText
+            Next
+            For Each lbl As Label In New Label() {FirstCaptionLabel, SecondCaptionLabel, SpeakersLabel}
+                lbl.ForeColor = .GP2SettingAppearanceMainColorText
+            Next
+
+            VolumeKnob.BackColor = .GP2SettingAppearanceVolumeColorBack
+            VolumeKnob.ActiveLedColor = .GP2SettingAppearanceVolumeColorActiveLed
+            VolumeKnob.InactiveLedColor = .GP2SettingAppearanceVolumeColorInactiveLed
+            VolumeKnob.DialColor = .GP2SettingAppearanceVolumeColorDial
+            VolumeKnob.HighDialColor = .GP2SettingAppearanceVolumeColorDialTooMuch
+            VolumeKnob.ForeColor = .GP2SettingAppearanceVolumeColorText
+            VolumeLabel.ForeColor = .GP2SettingAppearanceVolumeColorText
+            For Each bar As NineRays.Win.Widgets.LevelBar In New NineRays.Win.Widgets.LevelBar() {LeftChannelLevel, RightChannelLevel}
+                bar.LowColor = .GP2SettingAppearanceVolumePeak1ColorLow
+                bar.MidColor = .GP2SettingAppearanceVolumePeak1ColorMid
+                bar.HighColor = .GP2SettingAppearanceVolumePeak1ColorHig
+            Next
+            For Each bar As NineRays.Win.Widgets.LevelBar In New NineRays.Win.Widgets.LevelBar() {LeftPeakLevel, RightPeakLevel}
+                bar.LowColor = .GP2SettingAppearanceVolumePeak2ColorLow
+                bar.MidColor = .GP2SettingAppearanceVolumePeak2ColorMid
+                bar.HighColor = .GP2SettingAppearanceVolumePeak2ColorHig
+            Next
+            For Each btn As NineRays.Win.Widgets.MultimediaButton In New NineRays.Win.Widgets.MultimediaButton() {PlayButton, StopButton, PauseButton, PlaylistButton, BrowseButton}
+                btn.BackColor = .GP2SettingAppearanceButtonsColorFace
+                btn.HoverColor = .GP2SettingAppearanceButtonsColorHover
+                btn.ForeColor = .GP2SettingAppearanceButtonsColorText
+            Next
+
+            PlaylistFrontPanel.BackColor = .GP2SettingAppearancePlaylistColorBack1
+            PlaylistView.BackColor = .GP2SettingAppearancePlaylistColorBack2
+            PlaylistView.ForeColor = .GP2SettingAppearancePlaylistColorText
+            FourthAccentColor.Color = .GP2SettingAppearancePlaylistBarColorBack1
+            FifthAccentColor.Color = .GP2SettingAppearancePlaylistBarColorBack2
+            SixthAccentColor.Color = .GP2SettingAppearancePlaylistBarColorBack3
+            PlaylistLabel.ForeColor = .GP2SettingAppearancePlaylistBarColorText
+            FilesCountLabel.ForeColor = .GP2SettingAppearancePlaylistBarColorText
+            LoadLabel.BackColor = .GP2SettingAppearancePlaylistLoadingColorBack
+            LoadLabel.ForeColor = .GP2SettingAppearancePlaylistLoadingColorText
+            SearchBox.BackColor = .GP2SettingAppearancePlaylistSearchColorBack
+            SearchBox.ForeColor = .GP2SettingAppearancePlaylistSearchColorText
+            PlaylistTooltip.GradientStartColor = .GP2SettingAppearancePlaylistToolTipColorBack1
+            PlaylistTooltip.GradientEndColor = .GP2SettingAppearancePlaylistToolTipColorBack2
+        End With
+        TitleBand.Invalidate()
+        TopGradientPanel.Invalidate()
+    End Sub
+
+    ''' <summary>Shows PendingMessage on the player's screen.</summary>
+    Friend Sub ChangeScreen()
+        OnUi(Sub()
+                 titleBuilder = New System.Text.StringBuilder(PendingMessage & "   ")
+                 TagDisplay.Text = PendingMessage
+             End Sub)
+    End Sub
+
+    ''' <summary>Runs the action on the window's thread (queued when called from another one).</summary>
+    Private Sub OnUi(ByVal action As MethodInvoker)
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(action)
+        Else
+            action()
+        End If
+    End Sub
+#End Region
 
     Public Function QueryWindowValue(ByVal windowHandle As Long) As Long
         Dim result As Integer = SendMessage(CInt(windowHandle), CInt(DurationQueryFlag), 0, 0)
@@ -213,6 +349,48 @@ Public Class MainWindow
     Public Sub KeyboardHook_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles KeyboardHook.KeyDown
         MainWindow_KeyDown(e, Me.ContainsFocus)
     End Sub
+
+    ''' <summary>
+    ''' Shortcuts. The media keys act wherever the focus is; while the window has the focus (and
+    ''' the search box hasn't), Z X C V B stand for previous, play, pause, stop and next, and + / -
+    ''' for the volume.
+    ''' </summary>
+    Friend Sub MainWindow_KeyDown(ByVal e As System.Windows.Forms.KeyEventArgs, ByVal focused As Boolean)
+        Dim key As Keys = e.KeyCode
+        If focused AndAlso Not SearchBox.Focused Then
+            Select Case e.KeyCode
+                Case Keys.Z : key = Keys.MediaPreviousTrack
+                Case Keys.X : key = Keys.Play
+                Case Keys.C : key = Keys.Pause
+                Case Keys.V : key = Keys.MediaStop
+                Case Keys.B : key = Keys.MediaNextTrack
+                Case Keys.Add, Keys.Oemplus : key = Keys.VolumeUp
+                Case Keys.Subtract, Keys.OemMinus : key = Keys.VolumeDown
+            End Select
+        End If
+        Select Case key
+            Case Keys.Play
+                BtnPlay_Click(Me, EventArgs.Empty)
+            Case Keys.Pause
+                BtnPause_Click(Me, EventArgs.Empty)
+            Case Keys.MediaPlayPause
+                If PlayerState = PlayerState2.Playing Or PlayerState = PlayerState2.Paused Then
+                    BtnPause_Click(Me, EventArgs.Empty)
+                Else
+                    BtnPlay_Click(Me, EventArgs.Empty)
+                End If
+            Case Keys.MediaStop
+                BtnStop_Click(Me, EventArgs.Empty)
+            Case Keys.MediaNextTrack
+                CmdPlaylistNext_Click(Me, EventArgs.Empty)
+            Case Keys.MediaPreviousTrack
+                CmdPlaylistPrevious_Click(Me, EventArgs.Empty)
+            Case Keys.VolumeUp
+                VolumeKnob.Value += 5
+            Case Keys.VolumeDown
+                VolumeKnob.Value -= 5
+        End Select
+    End Sub
 #End Region
 
 #Region "Form Closing"
@@ -222,6 +400,20 @@ Public Class MainWindow
         Bass.BASS_Stop()
         Bass.BASS_Free()
         Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Leaves the program: playback stops, the audio engine is freed (MainWindow_Closing) and the
+    ''' application exits, which saves the settings. Runs once, whatever the reason.
+    ''' </summary>
+    Private Sub ForceExit(ByVal reason As String)
+        If IsExiting Then Return
+        IsExiting = True
+        PlayerState = PlayerState2.StopRequested
+        If myThread IsNot Nothing AndAlso myThread.IsAlive Then myThread.Abort()
+        TrayIcon.Visible = False
+        MainWindow_Closing(Me, New System.ComponentModel.CancelEventArgs())
+        Application.Exit()
     End Sub
 #End Region
 
@@ -274,6 +466,18 @@ Public Class MainWindow
         MinimizeWindow()
     End Sub
 
+    Private Sub MinimizeWindow()
+        TrayIcon.Visible = True
+        Me.WindowState = FormWindowState.Minimized
+    End Sub
+
+    Private Sub RestoreFromTray()
+        Me.Show()
+        Me.WindowState = FormWindowState.Normal
+        TrayIcon.Visible = False
+        Me.Activate()
+    End Sub
+
     Public Shared Function GetExtension(ByVal Strfilename As String) As String
         Dim objFile As New System.IO.FileInfo(Strfilename)
         Return objFile.Extension
@@ -314,6 +518,36 @@ Public Class MainWindow
         myscreens = Nothing
         ecr = Nothing
     End Sub
+
+    Private Sub DoPosWindow()
+        DoPosWindow(Me)
+    End Sub
+
+    Private Sub AlwaysOnTop()
+        Me.TopMost = Not Me.TopMost
+        AlwaysOnTopItem.Checked = Me.TopMost
+        My.Settings.GP2SettingGeneralAlwaysOnTop = Me.TopMost
+    End Sub
+
+    Private Sub ToggleFrequencySlider()
+        FrequencySlider.Visible = Not FrequencySlider.Visible
+        FrequencyShowItem.Checked = FrequencySlider.Visible
+        My.Settings.GP2SettingGeneralDisplayFrequencyBar = FrequencySlider.Visible
+    End Sub
+
+    Private Sub TogglePlaylist()
+        If PlaylistBackPanel.Visible Then
+            PlaylistBackPanel.Visible = False
+            Me.Height -= PlaylistBackPanel.Height
+        Else
+            Me.Height += PlaylistBackPanel.Height
+            PlaylistBackPanel.Visible = True
+        End If
+    End Sub
+
+    Private Sub CmdMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        MainMenu.Show(MenuButton, New Point(0, MenuButton.Height))
+    End Sub
 #End Region
 
 #Region "A Propos"
@@ -333,6 +567,51 @@ Public Class MainWindow
 
     Private Sub BalanceBar_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles BalanceSlider.MouseUp
         S_LoadDelayedToolTip()
+    End Sub
+
+    ''' <summary>
+    ''' Applies the balance to the playing channel; the value shows in a tooltip after the
+    ''' tooltip's delay.
+    ''' </summary>
+    Private Sub S_LoadDelayedToolTip()
+        Bass.BASS_ChannelSetAttributes(_streamrimselectedchannel, -1, -1, BalanceSlider.Value)
+        TooltipHelper.SetToolTip(BalanceSlider, "Balance : " & BalanceSlider.Value.ToString)
+    End Sub
+
+    Private Sub BalanceBar_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        BalanceSlider.Value = 0
+        S_LoadDelayedToolTip()
+    End Sub
+
+    Private Function ItemToolTipText(ByVal item As ListViewItem) As String
+        Dim tags(4) As String
+        GetTagBassFromFile(item.SubItems(0).Text, tags)
+        Return "Fichier : " & tags(4) & vbCrLf & "Piste : " & tags(0) & vbCrLf & "Artiste : " & tags(1) & vbCrLf & _
+               "Album : " & tags(2) & vbCrLf & "Titre : " & tags(3)
+    End Function
+
+    Private Sub LstPlayList_ItemMouseHover(ByVal sender As Object, ByVal e As ListViewItemMouseHoverEventArgs)
+        If My.Settings.GP2SettingPlaylistDisplayPlaylistItemTooltipHover Then
+            Dim p As Point = PlaylistView.PointToClient(Control.MousePosition)
+            PlaylistTooltip.Show(ItemToolTipText(e.Item), PlaylistView, p.X + 16, p.Y + 16, 5000)
+        End If
+    End Sub
+
+    Private Sub LstPlayList_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
+        If e.Button = MouseButtons.Middle AndAlso My.Settings.GP2SettingPlaylistDisplayPlaylistItemTooltipMiddleClick Then
+            Dim item As ListViewItem = PlaylistView.GetItemAt(e.X, e.Y)
+            If item IsNot Nothing Then PlaylistTooltip.Show(ItemToolTipText(item), PlaylistView, e.X + 16, e.Y + 16, 5000)
+        End If
+    End Sub
+
+    Private Sub ShowTooltipOnHoverItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        ShowTooltipOnHoverItem.Checked = Not ShowTooltipOnHoverItem.Checked
+        My.Settings.GP2SettingPlaylistDisplayPlaylistItemTooltipHover = ShowTooltipOnHoverItem.Checked
+    End Sub
+
+    Private Sub ShowTooltipOnMiddleClickItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        ShowTooltipOnMiddleClickItem.Checked = Not ShowTooltipOnMiddleClickItem.Checked
+        My.Settings.GP2SettingPlaylistDisplayPlaylistItemTooltipMiddleClick = ShowTooltipOnMiddleClickItem.Checked
     End Sub
 
 #End Region
@@ -400,6 +679,31 @@ Public Class MainWindow
         ctl_deplacement()
     End Sub
 
+    Private Sub LblTime_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        If Control.MouseButtons = MouseButtons.Left Then
+            Pass_x = e.X - Posx
+            Pass_y = e.Y - Posy
+            Me.Left = Me.Left + Pass_x
+            Me.Top = Me.Top + Pass_y
+        End If
+    End Sub
+
+    Private Sub LblTime_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        ctl_deplacement()
+    End Sub
+
+    Private Sub Lbl_Resize_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Posx = e.X
+        Posy = e.Y
+    End Sub
+
+    Private Sub Lbl_Resize_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        If Control.MouseButtons = MouseButtons.Left Then
+            Me.Width = Me.Width + e.X - Posx
+            Me.Height = Me.Height + e.Y - Posy
+        End If
+    End Sub
+
     Private Sub ctl_deplacement()
         If Me.Top < 35 Then
             Me.Top = 1
@@ -451,6 +755,11 @@ Public Class MainWindow
         bMouseSliderDown = True
     End Sub
 
+    Private Sub PositionBar_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        bMouseSliderDown = False
+        Bass.BASS_ChannelSetPosition(_streamrimselectedchannel, Bass.BASS_ChannelSeconds2Bytes(_streamrimselectedchannel, PositionSlider.Value))
+    End Sub
+
 #End Region
 
 #Region "Thread and Play from PlayList"
@@ -478,6 +787,289 @@ Public Class MainWindow
 
         Finally
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Body of the playing thread. The argument is "file|position": the stream is opened by the
+    ''' file's extension, starts at that position (bytes) and plays until its end, updating the
+    ''' displays; then the next track plays. A missing or unreadable file marks the row and opens
+    ''' the error window.
+    ''' </summary>
+    Private Sub PlaySong(ByVal arg As Object)
+        Dim args() As String = CStr(arg).Split("|"c)
+        Dim strFileName As String = args(0)
+        Dim flags As BASSStream = BASSStream.BASS_STREAM_DECODE Or BASSStream.BASS_UNICODE
+        Dim speakers() As BASSStream = {BASSStream.BASS_DEFAULT, BASSStream.BASS_SPEAKER_FRONT, BASSStream.BASS_SPEAKER_REAR, BASSStream.BASS_SPEAKER_CENLFE, BASSStream.BASS_SPEAKER_REAR2}
+        StopPlayback()
+        PlayerState = PlayerState2.Playing
+        CurrentFilePath = strFileName
+
+        Select Case GetExtension(strFileName).ToLower
+            Case ".wma"
+                auxChannel = BassWma.BASS_WMA_StreamCreateFile(strFileName, 0, 0, flags)
+            Case ".mpc"
+                auxChannel = BassMpc.BASS_MPC_StreamCreateFile(strFileName, 0, 0, flags)
+            Case ".mid"
+                auxChannel = BassMidi.BASS_MIDI_StreamCreateFile(strFileName, 0, 0, flags, 44100)
+                Dim font As Integer = BassMidi.BASS_MIDI_FontInit(My.Settings.GP2SettingGeneralDefaultSoundfontBank, 0)
+                If font <> 0 Then
+                    BassMidi.BASS_MIDI_StreamSetFonts(auxChannel, New BASS_MIDI_FONT() {New BASS_MIDI_FONT With {.font = font, .preset = -1}}, 1)
+                End If
+            Case Else
+                auxChannel = Bass.BASS_StreamCreateFile(strFileName, 0, 0, flags)
+        End Select
+
+        If auxChannel = 0 Then
+            Dim code As String = If(File.Exists(strFileName), "FILENOTLOADED", "FILENOTFOUND")
+            PlayerState = PlayerState2.StopRequested
+            OnUi(Sub() ShowPlayError(code))
+            Return
+        End If
+
+        If ReversePlayCheckBox.Checked Then
+            auxChannel = BassFx.BASS_FX_ReverseCreate(auxChannel, 2, BASSStream.BASS_STREAM_DECODE Or BASSStream.BASS_FX_FREESOURCE)
+        End If
+        _streamrimselectedchannel = BassFx.BASS_FX_TempoCreate(auxChannel, BASSStream.BASS_FX_FREESOURCE Or speakers(SpeakerCountBox.SelectedIndex))
+        sampleRate = AddFilesKHzBapsDureeBass_ex(strFileName, _streamrimselectedchannel)
+        channelCount = Bass.BASS_ChannelGetInfo(_streamrimselectedchannel).chans
+        If CLng(args(1)) > 0 Then Bass.BASS_ChannelSetPosition(_streamrimselectedchannel, CLng(args(1)))
+        Bass.BASS_ChannelSetAttributes(_streamrimselectedchannel, -1, VolumeKnob.Value, BalanceSlider.Value)
+        ApplyFrequency()
+
+        Dim totalSeconds As Double = Bass.BASS_ChannelBytes2Seconds(_streamrimselectedchannel, Bass.BASS_ChannelGetLength(_streamrimselectedchannel))
+        Dim rates As String = AddFilesKHzBass(strFileName).ToString & " " & (sampleRate \ 1000).ToString
+        OnUi(Sub()
+                 Dim title As String = New FileInfo(strFileName).Name
+                 If CurrentTrackIndex < PlaylistView.Items.Count AndAlso PlaylistView.Items(CurrentTrackIndex).Text = strFileName Then
+                     title = PlaylistView.Items(CurrentTrackIndex).SubItems(1).Text
+                 End If
+                 TitleLabel.Text = title
+                 TagDisplay.Text = title
+                 titleBuilder = New System.Text.StringBuilder(title & "   ")
+                 RatesDisplay.Text = rates
+                 PositionSlider.Maximum = CInt(totalSeconds)
+                 TitleTimer.Start()
+             End Sub)
+
+        Bass.BASS_ChannelPlay(_streamrimselectedchannel, False)
+        _isPlayingFile = True
+        RefreshPluginForms()
+
+        Dim peakLeft, peakRight As Integer
+        Dim peakTick As Integer = Environment.TickCount
+        Do
+            Select Case PlayerState
+                Case PlayerState2.StopRequested, PlayerState2.PreviousRequested, PlayerState2.NextRequested
+                    ProcessPlayerState(PlayerState)
+                    Return
+                Case PlayerState2.PauseRequested, PlayerState2.ResumeRequested
+                    UpdatePlayerState(PlayerState)
+            End Select
+            If Bass.BASS_ChannelIsActive(_streamrimselectedchannel) = BASSActive.BASS_ACTIVE_STOPPED Then Exit Do
+
+            Dim seconds As Double = Bass.BASS_ChannelBytes2Seconds(_streamrimselectedchannel, Bass.BASS_ChannelGetPosition(_streamrimselectedchannel))
+            Dim level As Integer = Bass.BASS_ChannelGetLevel(_streamrimselectedchannel)
+            Dim levelLeft As Integer = level And &HFFFF
+            Dim levelRight As Integer = (level >> 16) And &HFFFF
+            If Environment.TickCount - peakTick > My.Settings.GP2SettingGeneralVuMetersPeakResolution Then
+                peakLeft = 0
+                peakRight = 0
+                peakTick = Environment.TickCount
+            End If
+            peakLeft = Math.Max(peakLeft, levelLeft)
+            peakRight = Math.Max(peakRight, levelRight)
+            Dim pl As Integer = peakLeft, pr As Integer = peakRight
+            OnUi(Sub()
+                     ShowTime(seconds, totalSeconds)
+                     If Not bMouseSliderDown Then PositionSlider.Value = CInt(Math.Min(seconds, PositionSlider.Maximum))
+                     LeftChannelLevel.Value = levelLeft
+                     RightChannelLevel.Value = levelRight
+                     LeftPeakLevel.Value = pl
+                     RightPeakLevel.Value = pr
+                     MiniLeftMeter.Value = levelLeft * 100 \ 32768
+                     MiniRightMeter.Value = levelRight * 100 \ 32768
+                 End Sub)
+            System.Threading.Thread.Sleep(My.Settings.GP2SettingGeneralVuMetersResolution)
+        Loop
+
+        StopPlayback()
+        play_next()
+    End Sub
+
+    Private Sub ShowTime(ByVal seconds As Double, ByVal totalSeconds As Double)
+        Dim elapsed As String = TimeSpan.FromSeconds(Math.Floor(seconds)).ToString("mm\:ss")
+        Dim remaining As String = "-" & TimeSpan.FromSeconds(Math.Ceiling(Math.Max(0, totalSeconds - seconds))).ToString("mm\:ss")
+        If modelayout = 2 Then
+            TimeDisplay.Text = remaining
+            TimeLabel.Text = elapsed
+        Else
+            TimeDisplay.Text = elapsed
+            TimeLabel.Text = remaining
+        End If
+    End Sub
+
+    ''' <summary>Marks the playing row and opens the error window on it.</summary>
+    Private Sub ShowPlayError(ByVal code As String)
+        If CurrentTrackIndex >= PlaylistView.Items.Count Then Return
+        Dim item As ListViewItem = PlaylistView.Items(CurrentTrackIndex)
+        If code = "FILENOTFOUND" Then
+            item.ForeColor = My.Settings.GP2SettingAppearancePlaylistColorItemError1
+        Else
+            item.ForeColor = My.Settings.GP2SettingAppearancePlaylistColorItemError2
+        End If
+        Dim errorForm As New ErrorDetailsForm(code, item)
+        errorForm.Show(Me)
+    End Sub
+
+    Private Sub StopPlayback()
+        _isPlayingFile = False
+        stopResult = CInt(Bass.BASS_ChannelStop(_streamrimselectedchannel))
+        Bass.BASS_StreamFree(_streamrimselectedchannel)
+        _streamrimselectedchannel = 0
+        OnUi(Sub()
+                 TitleTimer.Stop()
+                 TimeDisplay.Text = "00:00"
+                 TimeLabel.Text = "00:00"
+                 PositionSlider.Value = 0
+                 For Each bar As NineRays.Win.Widgets.LevelBar In New NineRays.Win.Widgets.LevelBar() {LeftChannelLevel, RightChannelLevel, LeftPeakLevel, RightPeakLevel}
+                     bar.Value = 0
+                 Next
+                 MiniLeftMeter.Value = 0
+                 MiniRightMeter.Value = 0
+             End Sub)
+    End Sub
+
+    Private Sub TogglePause()
+        If Bass.BASS_ChannelIsActive(_streamrimselectedchannel) = BASSActive.BASS_ACTIVE_PLAYING Then
+            Bass.BASS_ChannelPause(_streamrimselectedchannel)
+            OnUi(AddressOf TitleTimer.Stop)
+        Else
+            Bass.BASS_ChannelPlay(_streamrimselectedchannel, False)
+            OnUi(AddressOf TitleTimer.Start)
+        End If
+    End Sub
+
+    ''' <summary>Plays the row after the current one (a random row when shuffling); none past the end.</summary>
+    Private Sub play_next()
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New MethodInvoker(AddressOf play_next))
+            Return
+        End If
+        If ShuffleCheckBox.Checked Or My.Settings.GP2SettingPlayingPreferencesRandomPlay Then
+            PlayItemAt(New Random().Next(PlaylistView.Items.Count))
+        Else
+            PlayItemAt(CurrentTrackIndex + 1)
+        End If
+    End Sub
+
+    ''' <summary>Plays the row before the current one; the first row stays the first.</summary>
+    Private Sub play_previous()
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New MethodInvoker(AddressOf play_previous))
+            Return
+        End If
+        PlayItemAt(Math.Max(0, CurrentTrackIndex - 1))
+    End Sub
+
+    Private Sub PlayItemAt(ByVal index As Integer)
+        If index < 0 OrElse index >= PlaylistView.Items.Count Then Return
+        CurrentTrackIndex = index
+        PlaylistView.SelectedItems.Clear()
+        PlaylistView.Items(index).Selected = True
+        PlaylistView.Items(index).EnsureVisible()
+        SLoadFilename(PlaylistView.Items(index).Text)
+    End Sub
+
+    Private Sub BtnPlay_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        If PlayerState = PlayerState2.Paused Then
+            PlayerState = PlayerState2.ResumeRequested
+        ElseIf PlaylistView.SelectedIndices.Count > 0 Then
+            PlayItemAt(PlaylistView.SelectedIndices(0))
+        Else
+            PlayItemAt(CurrentTrackIndex)
+        End If
+    End Sub
+
+    Private Sub LstPlayList_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        If PlaylistView.SelectedIndices.Count > 0 Then PlayItemAt(PlaylistView.SelectedIndices(0))
+    End Sub
+
+    Private Sub MenuPlaylistLire_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        LstPlayList_DoubleClick(sender, e)
+    End Sub
+
+    Private Sub Timer_Title_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
+        If titleBuilder Is Nothing OrElse titleBuilder.Length = 0 Then Return
+        titleBuilder.Append(titleBuilder(0)).Remove(0, 1)
+        TagDisplay.Text = titleBuilder.ToString
+    End Sub
+
+    Private Sub VolumeKnob_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        volumeLevel = VolumeKnob.Value
+        VolumeLabel.Text = VolumeKnob.Value.ToString & " %"
+        Bass.BASS_ChannelSetAttributes(_streamrimselectedchannel, -1, VolumeKnob.Value, -101)
+    End Sub
+
+    Private Sub VolumeKnob_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        VolumeKnob.Value += Math.Sign(e.Delta) * 5
+    End Sub
+
+    ''' <summary>
+    ''' The frequency slider gives a change in percent. Pitch keep changes the tempo alone, time
+    ''' keep the pitch alone (by as many semitones as the rate change would give), otherwise the
+    ''' playback rate changes both.
+    ''' </summary>
+    Private Sub ApplyFrequency()
+        Dim percent As Integer = FrequencySlider.Value
+        If PitchKeepCheckBox.Checked Then
+            BassFx.BASS_FX_TempoSet(_streamrimselectedchannel, percent, 0, 0)
+            Bass.BASS_ChannelSetAttributes(_streamrimselectedchannel, 0, -1, -101)
+        ElseIf TimeKeepCheckBox.Checked Then
+            BassFx.BASS_FX_TempoSet(_streamrimselectedchannel, 0, 0, CSng(12 * Math.Log(1 + percent / 100, 2)))
+            Bass.BASS_ChannelSetAttributes(_streamrimselectedchannel, 0, -1, -101)
+        Else
+            BassFx.BASS_FX_TempoSet(_streamrimselectedchannel, 0, 0, 0)
+            Bass.BASS_ChannelSetAttributes(_streamrimselectedchannel, sampleRate * (100 + percent) \ 100, -1, -101)
+        End If
+    End Sub
+
+    Private Sub FrequencyBar_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        FrequencySlider.Value = 0
+        ApplyFrequency()
+    End Sub
+
+    Private Sub MenuSubItemOptions_FrequencySlider_DefaultValue_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        FrequencyBar_DoubleClick(sender, e)
+    End Sub
+
+    Private Sub FrequencyBar_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        If e.Button = MouseButtons.Left Then
+            ApplyFrequency()
+            TooltipHelper.SetToolTip(FrequencySlider, "Fréquence : " & FrequencySlider.Value.ToString & " %")
+        End If
+    End Sub
+
+    Private Sub Chk_PitchKeep_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        If PitchKeepCheckBox.Checked Then TimeKeepCheckBox.Checked = False
+        ApplyFrequency()
+    End Sub
+
+    Private Sub Chk_TimeKeep_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        If TimeKeepCheckBox.Checked Then PitchKeepCheckBox.Checked = False
+        ApplyFrequency()
+    End Sub
+
+    ''' <summary>The speakers' choice is kept and the playing file restarts on them where it was.</summary>
+    Private Sub cbNbSpeakers_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        My.Settings.GP2SettingGeneralCustomNbSpeakers = SpeakerCountBox.Text
+        Chk_ReversePlay_CheckedChanged(sender, e)
+    End Sub
+
+    Private Sub MenuItem_choose_soundfont_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        If SoundfontDialog.ShowDialog() = DialogResult.OK Then
+            My.Settings.GP2SettingGeneralDefaultSoundfontBank = SoundfontDialog.FileName
+            My.Settings.GP2SettingGeneralDefaultSoundfontDirectory = Path.GetDirectoryName(SoundfontDialog.FileName)
+        End If
     End Sub
 
 #End Region
@@ -1149,6 +1741,185 @@ Public Class MainWindow
         ShowFileMenu()
     End Sub
 
+    Private Sub ShowFileMenu()
+        If FileDialog.ShowDialog() = DialogResult.OK Then
+            Me.AddFilesInPlaylist(FileDialog.FileNames)
+            UpdateVisiblePlaylist()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Adds a row for the file (path in SubItems(0), display text in SubItems(1)), or takes the
+    ''' row given. Its text follows the display mask at once when bRefresh is set or when the row
+    ''' is among those in view; the others get theirs when they scroll into view.
+    ''' </summary>
+    Private Sub AddFilesTags(ByVal strFileName As String, ByVal bRefresh As Boolean, ByVal lvItem As ListViewItem)
+        If PlaylistView.InvokeRequired Then
+            PlaylistView.Invoke(New Action(Of String, Boolean, ListViewItem)(AddressOf AddFilesTags), strFileName, bRefresh, lvItem)
+            Return
+        End If
+        If lvItem Is Nothing Then
+            lvItem = New ListViewItem(strFileName)
+            lvItem.SubItems.Add(New FileInfo(strFileName).Name)
+            PlaylistView.Items.Add(lvItem)
+        End If
+        Dim top As Integer = If(PlaylistView.TopItem Is Nothing, 0, PlaylistView.TopItem.Index)
+        If bRefresh Or lvItem.Index <= top + 50 Then
+            refreshplaylist(PlaylistView, -50, lvItem.Index)
+        End If
+    End Sub
+
+    ''' <summary>Adds the entries of an .m3u playlist; comment lines (#) and blank lines are skipped.</summary>
+    Private Sub LoadTunefromPlaylist(ByVal strFileName As String)
+        Dim strLine As String
+        playlistReader = New StreamReader(strFileName, DetectStreamEncoding(strFileName), True)
+        Try
+            Do While playlistReader.Peek() >= 0
+                strLine = playlistReader.ReadLine().Trim()
+                If strLine.Length > 0 AndAlso Not strLine.StartsWith("#") Then
+                    AddFilesTags(Path.Combine(Path.GetDirectoryName(Path.GetFullPath(strFileName)), strLine), False, Nothing)
+                End If
+            Loop
+        Finally
+            playlistReader.Close()
+        End Try
+    End Sub
+
+    ''' <summary>Writes the rows' paths as an .m3u playlist (UTF-16, which DetectStreamEncoding reads back).</summary>
+    Private Sub SavePlayListtoM3U(ByVal stream As Stream)
+        Dim writer As New StreamWriter(stream, Encoding.Unicode)
+        writer.WriteLine("#EXTM3U")
+        For Each item As ListViewItem In PlaylistView.Items
+            writer.WriteLine(item.Text)
+        Next
+        writer.Flush()
+    End Sub
+
+    Private Sub CmdPlaylistSave_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        If SavePlaylistDialog.ShowDialog() = DialogResult.OK Then
+            Using stream As New FileStream(SavePlaylistDialog.FileName, FileMode.Create)
+                SavePlayListtoM3U(stream)
+            End Using
+        End If
+    End Sub
+
+    Private Sub RemoveSelectedFiles()
+        For Each item As ListViewItem In PlaylistView.SelectedItems
+            item.Remove()
+        Next
+        AutoSavePlaylist()
+        UpdateVisiblePlaylist()
+    End Sub
+
+    Private Sub CmdPlaylistDeleteFiles_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        RemoveSelectedFiles()
+    End Sub
+
+    Private Sub MenuPlaylistVider_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        PlaylistView.Items.Clear()
+        AutoSavePlaylist()
+        UpdateVisiblePlaylist()
+    End Sub
+
+    ''' <summary>Rebuilds the text of the rows in view, and the files' count.</summary>
+    Private Sub UpdateVisiblePlaylist()
+        If Me.InvokeRequired Then
+            Me.Invoke(New MethodInvoker(AddressOf UpdateVisiblePlaylist))
+            Return
+        End If
+        FilesCountLabel.Text = PlaylistView.Items.Count.ToString & " fichier(s)"
+        If PlaylistView.TopItem IsNot Nothing Then refreshplaylist(PlaylistView, 0, PlaylistView.TopItem.Index)
+    End Sub
+
+    Private Sub Worker_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs)
+        If WorkerTask = LoadPlaylistCommand AndAlso FilesToAdd IsNot Nothing Then
+            WorkerTask = AddFilesCommand
+            Worker.RunWorkerAsync()
+            Return
+        End If
+        LoadLabel.Visible = False
+        UpdateVisiblePlaylist()
+    End Sub
+
+    Private Sub MenuPlaylistOptionsValider_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        My.Settings.GP2SettingPlaylistDisplayMask = MaskValueBox.Text
+        My.Settings.GP2SettingPlaylistDisplayMaskSep = SeparatorValueBox.Text
+        refreshplaylist(PlaylistView, PlaylistView.Items.Count, 0)
+    End Sub
+
+    Private Sub LstPlayList_ColumnClick(ByVal sender As Object, ByVal e As ColumnClickEventArgs)
+        sortMode = If(sortMode = "Asc", "Desc", "Asc")
+        PlaylistView.ListViewItemSorter = New ListViewItemSorter(e.Column, sortMode)
+    End Sub
+
+    Private Sub LstPlayList_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+        SecondColumn.Width = Math.Max(0, PlaylistView.ClientSize.Width - FirstColumn.Width)
+    End Sub
+
+    ''' <summary>Selects the first row whose text or path holds the search box's text.</summary>
+    Private Sub SearchFromListBox()
+        lastIndex = -1
+        SearchFromListBoxFile()
+    End Sub
+
+    ''' <summary>Selects the next matching row after the last one found, from the top again at the end.</summary>
+    Private Sub SearchFromListBoxFile()
+        If Me.InvokeRequired Then
+            Me.Invoke(New MethodInvoker(AddressOf SearchFromListBoxFile))
+            Return
+        End If
+        Dim text As String = SearchBox.Text.ToLower
+        If text.Length = 0 Then Return
+        Dim count As Integer = PlaylistView.Items.Count
+        For i As Integer = 1 To count
+            Dim item As ListViewItem = PlaylistView.Items((lastIndex + i) Mod count)
+            If item.SubItems(1).Text.ToLower.Contains(text) Or item.Text.ToLower.Contains(text) Then
+                lastIndex = item.Index
+                PlaylistView.SelectedItems.Clear()
+                item.Selected = True
+                item.EnsureVisible()
+                Return
+            End If
+        Next
+    End Sub
+
+    Private Sub txtSearch_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
+        If e.KeyChar = ChrW(Keys.Enter) Then
+            e.Handled = True
+            btnSearchNext_Click(sender, e)
+        End If
+    End Sub
+
+    Private Sub ShowConfigBoxForSearch(ByVal owner As Form)
+        Dim checkForm As New FileCheckForm
+        checkForm.Show(owner)
+    End Sub
+
+    Private Function SelectedPath() As String
+        If PlaylistView.SelectedItems.Count = 0 Then Return Nothing
+        Return PlaylistView.SelectedItems(0).Text
+    End Function
+
+    Private Sub MenuPlaylistInfosInformations_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        If SelectedPath() IsNot Nothing Then ShowTrackInfo(SelectedPath())
+    End Sub
+
+    Private Sub MenuPlaylistInfosExplorer_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        If SelectedPath() IsNot Nothing Then Process.Start(Path.GetDirectoryName(SelectedPath()))
+    End Sub
+
+    Private Sub MenuPlaylistInfosInfosdebug_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim strFileName As String = SelectedPath()
+        If strFileName Is Nothing Then Return
+        Dim handle As Integer = Bass.BASS_StreamCreateFile(strFileName, 0, 0, BASSStream.BASS_STREAM_DECODE)
+        Dim seconds As Double = Bass.BASS_ChannelBytes2Seconds(handle, Bass.BASS_ChannelGetLength(handle))
+        Bass.BASS_StreamFree(handle)
+        MsgBox("Fichier : " & strFileName & vbCrLf & _
+               "Fréquence : " & AddFilesKHzBapsDureeBass(strFileName) & " Hz" & vbCrLf & _
+               "Débit : " & AddFilesKHzBass(strFileName) & " kbps" & vbCrLf & _
+               "Durée : " & TimeSpan.FromSeconds(Math.Max(0, Math.Round(seconds))).ToString, MsgBoxStyle.Information, "Infos debug")
+    End Sub
+
 #Region "Evenement sur bouton playlist"
     Private Sub CmdPlaylistNext_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PlaylistNextButton.Click
         PlayerState = PlayerState2.PreviousRequested
@@ -1273,7 +2044,7 @@ Public Class MainWindow
         If e.KeyCode = Keys.F3 Then
             e.Handled = True
             Try
-                ThSearching.Abort()
+                If ThSearching IsNot Nothing Then ThSearching.Abort()
                 ThSearching = Nothing
                 ThSearching = New System.Threading.Thread(AddressOf SearchFromListBoxFile)
                 ThSearching.Name = "Internal searching thread"
@@ -1290,7 +2061,7 @@ Public Class MainWindow
 
     Private Sub txtSearch_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles SearchBox.TextChanged
         Try
-            ThSearching.Abort()
+            If ThSearching IsNot Nothing Then ThSearching.Abort()
             ThSearching = Nothing
             ThSearching = New System.Threading.Thread(AddressOf SearchFromListBox)
             ThSearching.Name = "Internal searching thread"
@@ -1327,7 +2098,7 @@ Public Class MainWindow
 
     Private Sub btnSearchNext_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SearchNextButton.Click
         Try
-            ThSearching.Abort()
+            If ThSearching IsNot Nothing Then ThSearching.Abort()
             ThSearching = Nothing
             ThSearching = New System.Threading.Thread(AddressOf SearchFromListBoxFile)
             ThSearching.Name = "Internal searching thread"

@@ -3,6 +3,67 @@ Partial Public Class OptionsForm
     Inherits System.Windows.Forms.Form
 
     Private parentForm As System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' One PropertySpec a setting (Tag = the setting's name), in the bag of the first prefix its
+    ''' name starts with; a tree page a bag.
+    ''' </summary>
+    Public Sub New(ByVal parent As Form)
+        InitializeComponent()
+        parentForm = parent
+        rien = New PropertyContainer.PropertyTable
+        bagAppearanceMainTitleBar = New PropertyContainer.PropertyTable
+        bagAppearanceMainWindow = New PropertyContainer.PropertyTable
+        bagAppearancePlaylistTitleBar = New PropertyContainer.PropertyTable
+        bagAppearancePlaylist = New PropertyContainer.PropertyTable
+        bagAppearanceButtons = New PropertyContainer.PropertyTable
+        bagAppearanceGeneral = New PropertyContainer.PropertyTable
+        bagAppearanceVolume = New PropertyContainer.PropertyTable
+        bagGeneralOptions = New PropertyContainer.PropertyTable
+        bagPlaylistOptions = New PropertyContainer.PropertyTable
+        bagPlayingPreferencesOptions = New PropertyContainer.PropertyTable
+        bagFileTypesOptions = New PropertyContainer.PropertyTable
+        Dim prefixes() As String = {"AppearanceTitleBar", "AppearanceMain", "AppearancePlaylistBar", "AppearancePlaylist", "AppearanceButtons", "AppearanceGeneral", "AppearanceVolume", "General", "Playlist", "PlayingPreferences"}
+        Dim pages() As String = {"Barre de titre", "Fenêtre principale", "Barre de la playlist", "Playlist", "Boutons", "Général", "Volume", "Général", "Playlist", "Lecture"}
+        Dim bags() As PropertyContainer.PropertyTable = {bagAppearanceMainTitleBar, bagAppearanceMainWindow, bagAppearancePlaylistTitleBar, bagAppearancePlaylist, bagAppearanceButtons, bagAppearanceGeneral, bagAppearanceVolume, bagGeneralOptions, bagPlaylistOptions, bagPlayingPreferencesOptions}
+        For Each p As System.Configuration.SettingsProperty In App.Configuration.SettingsModule.Settings.Properties
+            For i As Integer = 0 To prefixes.Length - 1
+                If p.Name.StartsWith("GP2Setting" & prefixes(i)) Then
+                    Dim spec As New PropertyContainer.PropertySpec(p.Name.Substring(10 + prefixes(i).Length), p.PropertyType, pages(i), p.Name, Nothing)
+                    spec.Tag = p.Name
+                    bags(i).Properties.Add(spec)
+                    bags(i)(spec.Name) = App.Configuration.SettingsModule.Settings(p.Name)
+                    Exit For
+                End If
+            Next
+        Next
+        Dim root As TreeNode = OptionsTreeView.Nodes.Add("Options")
+        Dim appearance As TreeNode = root.Nodes.Add("Apparence")
+        root.Tag = rien
+        appearance.Tag = rien
+        For i As Integer = 0 To bags.Length - 1
+            Dim node As TreeNode = If(i < 7, appearance, root).Nodes.Add(pages(i))
+            node.Tag = bags(i)
+        Next
+        root.Nodes.Add("Types de fichiers").Tag = bagFileTypesOptions
+        root.ExpandAll()
+    End Sub
+
+    Private Sub OptionsTreeView_AfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles OptionsTreeView.AfterSelect
+        OptionsPropertyGrid.SelectedObject = e.Node.Tag
+    End Sub
+
+    Private Sub Bags_SetValue(ByVal sender As Object, ByVal e As PropertyContainer.PropertySpecEventArgs) Handles bagAppearanceMainTitleBar.SetValue, bagAppearanceMainWindow.SetValue, bagAppearancePlaylistTitleBar.SetValue, bagAppearancePlaylist.SetValue, bagGeneralOptions.SetValue
+        App.Configuration.SettingsModule.Settings(e.Tag.ToString) = e.Value
+    End Sub
+
+    ''' <summary>
+    ''' Cancel drops the edits not yet saved by reading the stored settings back.
+    ''' </summary>
+    Private Sub CancelButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CancelButton.Click
+        App.Configuration.SettingsModule.Settings.Reload()
+        MyBase.Close()
+    End Sub
 #Region " Fenêtre des options "
 
     Private WithEvents rien As PropertyContainer.PropertyTable
