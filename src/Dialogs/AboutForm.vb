@@ -37,9 +37,8 @@ Public Class AboutForm
 
     ' Ouvre le site web du logiciel
     Private Sub SydeVexLink_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles SydeVexLink.LinkClicked
-        ' The empty string is passed as the argument list, so the shell opens the URL with its
-        ' default handler.
-        Process.Start("http://www.player-software.example", "")
+        ' The desktop shell (explorer.exe) opens the URL with its default handler.
+        Process.Start("explorer.exe", "http://www.player-software.example")
     End Sub
 
     ''' <summary>

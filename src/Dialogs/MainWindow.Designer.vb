@@ -740,9 +740,9 @@ Partial Class MainWindow
         '
         Me.AboutLink.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right
         Me.AboutLink.LinkColor = System.Drawing.Color.SteelBlue
-        Me.AboutLink.Location = New System.Drawing.Point(314, 58)
+        Me.AboutLink.Location = New System.Drawing.Point(340, 36)
         Me.AboutLink.Name = "AboutLink"
-        Me.AboutLink.Size = New System.Drawing.Size(80, 16)
+        Me.AboutLink.Size = New System.Drawing.Size(54, 16)
         Me.AboutLink.Text = "A propos"
         '
         'SeparatorPanel

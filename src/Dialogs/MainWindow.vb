@@ -1905,7 +1905,7 @@ Public Class MainWindow
     End Sub
 
     Private Sub MenuPlaylistInfosExplorer_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        If SelectedPath() IsNot Nothing Then Process.Start(Path.GetDirectoryName(SelectedPath()))
+        If SelectedPath() IsNot Nothing Then Process.Start("explorer.exe", """" & Path.GetDirectoryName(SelectedPath()) & """")
     End Sub
 
     Private Sub MenuPlaylistInfosInfosdebug_Click(ByVal sender As Object, ByVal e As System.EventArgs)

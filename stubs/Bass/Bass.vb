@@ -142,12 +142,13 @@ Namespace Un4seen.Bass
         End Function
 
         Friend Shared Function Wrap(h As Integer, flags As BASSStream, reverse As Boolean) As Integer
-            Dim c = Use(h, CType(Nothing, Chan), Function(s) s.Copy())
-            If c Is Nothing Then Return 0
-            c.Flags = flags : c.State = BASSActive.BASS_ACTIVE_STOPPED : c.Tempo = 0
-            c.FreeSrc = If(flags.HasFlag(BASSStream.BASS_FX_FREESOURCE), h, 0)
-            If reverse Then c.Rev = True : c.Pos = c.Len()
-            Return Add(c)
+            Return Use(h, 0, Function(s)
+                                 Dim c = s.Copy()
+                                 c.Flags = flags : c.State = BASSActive.BASS_ACTIVE_STOPPED : c.Tempo = 0
+                                 c.FreeSrc = If(flags.HasFlag(BASSStream.BASS_FX_FREESOURCE), h, 0)
+                                 If reverse Then c.Rev = True : c.Pos = c.Len()
+                                 Return Add(c)
+                             End Function)
         End Function
 
         Private Shared Function Ids() As List(Of Integer)
