@@ -1,5 +1,6 @@
 ' Test helper: runs the player as the start does (the default instance of Dialogs.MainWindow)
-' on one window thread with its message loop, and lets the tests act on that thread.
+' on one window thread with its message loop, lets the tests act on that thread, answers the
+' modal dialogs that an action opens, and makes the media files the tests play.
 Friend Module Player
 
     Private uiThread As Threading.Thread
@@ -9,6 +10,7 @@ Friend Module Player
     Friend ReadOnly Property Window() As Dialogs.MainWindow
         Get
             If uiThread Is Nothing Then
+                Environment.SetEnvironmentVariable("PATH", Path.GetFullPath(Path.Combine(Data, "..", "..", "stubs", "desktop")) & ":" & Environment.GetEnvironmentVariable("PATH"))
                 uiThread = New Threading.Thread(Sub()
                                                     mainWindow = Global.My.MyProject.Forms.MainWindow
                                                     started.Set()
@@ -40,5 +42,83 @@ Friend Module Player
             If Date.Now > limit Then Throw New TimeoutException("condition not met in " & seconds & " s")
             Threading.Thread.Sleep(50)
         Loop
+    End Sub
+
+    ''' <summary>
+    ''' Runs the action on the window's thread while another thread waits for the modal dialog
+    ''' that it opens and answers it.
+    ''' </summary>
+    Friend Sub WithDialog(ByVal action As Action, ByVal answer As Action(Of Form))
+        Dim helper As New Threading.Thread(Sub()
+                                               Dim dialog As Form = Nothing
+                                               WaitFor(Function()
+                                                           dialog = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
+                                                           Return dialog IsNot Nothing
+                                                       End Function)
+                                               mainWindow.BeginInvoke(Sub() answer(dialog))
+                                           End Sub)
+        helper.Start()
+        OnUi(action)
+        helper.Join()
+    End Sub
+
+    ''' <summary>Answers a file dialog with the given file name(s), as typed in its name box.</summary>
+    Friend Function ChooseFile(ByVal dialog As FileDialog, ByVal names As String) As Action(Of Form)
+        Return Sub(form)
+                   Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                   CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox).Text = names
+                   CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog), Button).PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>Closes a message box, keeping its text in the given list.</summary>
+    Friend Function ReadMessage(ByVal texts As List(Of String)) As Action(Of Form)
+        Return Sub(form)
+                   texts.Add(CStr(form.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form)))
+                   form.Close()
+               End Sub
+    End Function
+
+    ''' <summary>The tests' data folder (tests/data), and a fresh working folder.</summary>
+    Friend ReadOnly Property Data() As String
+        Get
+            Return Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "data"))
+        End Get
+    End Property
+
+    Friend Function NewFolder() As String
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "player-tests", Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Return folder
+    End Function
+
+    ''' <summary>Writes a 16-bit stereo PCM WAV file: a sine tone of the given length.</summary>
+    Friend Function MakeWav(ByVal file As String, ByVal seconds As Double) As String
+        Dim frames As Integer = CInt(44100 * seconds)
+        Using w As New BinaryWriter(IO.File.Create(file))
+            w.Write(Text.Encoding.ASCII.GetBytes("RIFF")) : w.Write(36 + frames * 4) : w.Write(Text.Encoding.ASCII.GetBytes("WAVEfmt "))
+            w.Write(16) : w.Write(CShort(1)) : w.Write(CShort(2)) : w.Write(44100) : w.Write(44100 * 4) : w.Write(CShort(4)) : w.Write(CShort(16))
+            w.Write(Text.Encoding.ASCII.GetBytes("data")) : w.Write(frames * 4)
+            For i As Integer = 0 To frames - 1
+                Dim v As Short = CShort(12000 * Math.Sin(2 * Math.PI * 440 * i / 44100))
+                w.Write(v) : w.Write(v)
+            Next
+        End Using
+        Return file
+    End Function
+
+    ''' <summary>Clicks a control as the user does (its OnClick).</summary>
+    Friend Sub Click(ByVal target As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, New Object() {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Empties the playlist and stops what plays.</summary>
+    Friend Sub Reset()
+        Dim w As Dialogs.MainWindow = Window
+        OnUi(Sub()
+                 w.PlayerState = Dialogs.MainWindow.PlayerState2.StopRequested
+                 w.PlaylistView.Items.Clear()
+             End Sub)
+        Threading.Thread.Sleep(100)
     End Sub
 End Module

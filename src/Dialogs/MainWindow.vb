@@ -207,14 +207,14 @@ Public Class MainWindow
                 led.InactiveColor = .GP2SettingAppearanceMainDigitsColorInactive
                 led.ActiveColor = .GP2SettingAppearanceMainDigitsColorActive
             Next
+            FirstCaptionLabel.ForeColor = .GP2SettingAppearanceMainDigitsColorActive
+            SecondCaptionLabel.ForeColor = .GP2SettingAppearanceMainDigitsColorActive
+            SpeakersLabel.ForeColor = .GP2SettingAppearanceMainColorText
             FxButton.BackColor = .GP2SettingAppearanceMainBtnFXColorBack
             FxButton.ForeColor = .GP2SettingAppearanceMainBtnFxColorText
             For Each box As CheckBox In New CheckBox() {ReversePlayCheckBox, PitchKeepCheckBox, TimeKeepCheckBox}
                 box.BackColor = .GP2SettingAppearanceMainChkColorBack
                 box.ForeColor = .GP2SettingAppearanceMainChkColorText
-            Next
-            For Each lbl As Label In New Label() {FirstCaptionLabel, SecondCaptionLabel, SpeakersLabel}
-                lbl.ForeColor = .GP2SettingAppearanceMainColorText
             Next
 
             VolumeKnob.BackColor = .GP2SettingAppearanceVolumeColorBack
@@ -853,7 +853,10 @@ Public Class MainWindow
 
         Bass.BASS_ChannelPlay(_streamrimselectedchannel, False)
         _isPlayingFile = True
-        RefreshPluginForms()
+        OnUi(Sub()
+                 If EqualizerForm IsNot Nothing Then EqualizerForm.Channel = _streamrimselectedchannel
+                 RefreshPluginForms()
+             End Sub)
 
         Dim peakLeft, peakRight As Integer
         Dim peakTick As Integer = Environment.TickCount
