@@ -1449,8 +1449,7 @@ Public Class MainWindow
     End Sub
 
     Private Sub MainWindow_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
-        Dim dropedfile() As String = e.Data.GetData("FileDrop", False)
-        Me.AddFilesInPlaylist(dropedfile)
+        LstPlayList_DragDrop(sender, e)
     End Sub
 
     Private Sub LstPlayList_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles PlaylistView.KeyDown

@@ -78,16 +78,27 @@ Namespace SydeVex.WinControls
         End Sub
     End Class
 
-    ' Under Mono's managed ListView the scroll bars send WM_VSCROLL, the wheel and the keys scroll it too:
-    ' after each of these messages the top item tells whether the view moved.
+    ' After a scroll bar, wheel or key scroll the top item tells whether the view moved.
     Public Class DragDropListView
         Inherits ListView
         Public Event LVScrollEvent As EventHandler
         Private _top As Integer = -1
 
+        Public Sub New()
+            ' Mono's managed ListView scrolls with scroll bar controls of its own, which send it no WM_VSCROLL.
+            For Each f As Reflection.FieldInfo In GetType(ListView).GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Dim bar As ScrollBar = TryCast(f.GetValue(Me), ScrollBar)
+                If bar IsNot Nothing Then AddHandler bar.ValueChanged, Sub() TopChanged()
+            Next
+        End Sub
+
         Protected Overrides Sub WndProc(ByRef m As Message)
             MyBase.WndProc(m)
             If m.Msg <> &H115 AndAlso m.Msg <> &H20A AndAlso m.Msg <> &H100 Then Return ' WM_VSCROLL, WM_MOUSEWHEEL, WM_KEYDOWN
+            TopChanged()
+        End Sub
+
+        Private Sub TopChanged()
             Dim t = If(TopItem Is Nothing, -1, TopItem.Index)
             If t = _top Then Return
             _top = t
