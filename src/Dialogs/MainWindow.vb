@@ -781,6 +781,7 @@ Public Class MainWindow
                 myThread = New System.Threading.Thread(AddressOf PlaySong)
                 myThread.Name = "Playing thread"
                 myThread.IsBackground = True
+                PlayerState = PlayerState2.Playing
                 myThread.Start(filename & "|" & modePlaylist)
             End Try
         Catch outerEx As Exception
@@ -801,7 +802,6 @@ Public Class MainWindow
         Dim flags As BASSStream = BASSStream.BASS_STREAM_DECODE Or BASSStream.BASS_UNICODE
         Dim speakers() As BASSStream = {BASSStream.BASS_DEFAULT, BASSStream.BASS_SPEAKER_FRONT, BASSStream.BASS_SPEAKER_REAR, BASSStream.BASS_SPEAKER_CENLFE, BASSStream.BASS_SPEAKER_REAR2}
         StopPlayback()
-        PlayerState = PlayerState2.Playing
         CurrentFilePath = strFileName
 
         Select Case GetExtension(strFileName).ToLower
@@ -902,7 +902,7 @@ Public Class MainWindow
     Private Sub ShowTime(ByVal seconds As Double, ByVal totalSeconds As Double)
         Dim elapsed As String = TimeSpan.FromSeconds(Math.Floor(seconds)).ToString("mm\:ss")
         Dim remaining As String = "-" & TimeSpan.FromSeconds(Math.Ceiling(Math.Max(0, totalSeconds - seconds))).ToString("mm\:ss")
-        If modelayout = 2 Then
+        If modelayout = 1 Then
             TimeDisplay.Text = remaining
             TimeLabel.Text = elapsed
         Else
@@ -943,7 +943,7 @@ Public Class MainWindow
     End Sub
 
     Private Sub TogglePause()
-        If Bass.BASS_ChannelIsActive(_streamrimselectedchannel) = BASSActive.BASS_ACTIVE_PLAYING Then
+        If PlayerState = PlayerState2.Paused Then
             Bass.BASS_ChannelPause(_streamrimselectedchannel)
             OnUi(AddressOf TitleTimer.Stop)
         Else
@@ -1615,7 +1615,7 @@ Public Class MainWindow
         Try
             Extension_tmp = GetExtension(strFileName).ToLower
 
-            If ".gp3|.gp4|.gp5".Contains(Extension_tmp) Then
+            If Array.IndexOf(New String() {".gp3", ".gp4", ".gp5"}, Extension_tmp) >= 0 Then
                 Extension_tmp = Nothing
 
                 Dim tmpGPMDWrapper As New GPMiDWrapper.GPMiDWrapper(strFileName)
