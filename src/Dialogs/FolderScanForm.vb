@@ -54,9 +54,12 @@ Public Class FolderScanForm
         For Each p As String In pattern.Split(";"c)
             _selectedPaths.AddRange(IO.Directory.GetFiles(SelectedDirTextBox.Text, p.Trim, If(IncludeSubdirsCheckBox.Checked, IO.SearchOption.AllDirectories, IO.SearchOption.TopDirectoryOnly)))
         Next
+        Do While My.Forms.MainWindow.Worker.IsBusy ' files still being added (a previous OK): theirs first
+            Application.DoEvents()
+        Loop
         My.Forms.MainWindow.FilesToAdd = CType(_selectedPaths.ToArray(GetType(String)), String())
         My.Forms.MainWindow.WorkerTask = MainWindow.AddFilesCommand
-        If Not My.Forms.MainWindow.Worker.IsBusy Then My.Forms.MainWindow.Worker.RunWorkerAsync()
+        My.Forms.MainWindow.Worker.RunWorkerAsync()
         If Not KeepOpenCheckBox.Checked Then Me.Close()
     End Sub
 

@@ -79,7 +79,8 @@ Public Class MainWindow
 
     Public Shared Sub InvokeChangeMainScreen(sAction As String)
         PendingMessage = sAction
-        My.Forms.MainWindow.ChangeScreen()
+        ' The open window: My.Forms gives each calling thread a window of its own.
+        CType(Application.OpenForms("MainWindow"), MainWindow).ChangeScreen()
     End Sub
 
     Public Sub New()
@@ -468,7 +469,7 @@ Public Class MainWindow
 
     Private Sub MinimizeWindow()
         TrayIcon.Visible = True
-        Me.WindowState = FormWindowState.Minimized
+        Me.Hide() ' minimizing hides it (MainWindow_Resize) only where a window manager minimizes
     End Sub
 
     Private Sub RestoreFromTray()
@@ -503,7 +504,7 @@ Public Class MainWindow
         Next
 
         If ecran <> -1 Then
-            If ecran = 1 Then
+            If ecran = 1 Or ecr = 0 Then ' a single screen: centred on it
                 pForm.Left = myscreens(0).WorkingArea.Left + (myscreens(0).WorkingArea.Width - pForm.Width) / 2
                 pForm.Top = myscreens(0).WorkingArea.Top + (myscreens(0).WorkingArea.Height - pForm.Height) / 2
             Else
@@ -896,6 +897,7 @@ Public Class MainWindow
         Loop
 
         StopPlayback()
+        PlayerState = PlayerState2.StopRequested
         play_next()
     End Sub
 

@@ -78,6 +78,17 @@ Namespace App.Configuration
                 Return defaultInstance
             End Get
         End Property
+
+        ''' <summary>
+        ''' Mono's settings provider writes a setting left at its default (or not read) as an empty
+        ''' value, read back as Color.Empty or "": every setting is given its value before saving.
+        ''' </summary>
+        Public Overrides Sub Save()
+            For Each value As Global.System.Configuration.SettingsPropertyValue In Me.PropertyValues
+                value.PropertyValue = value.PropertyValue
+            Next
+            MyBase.Save()
+        End Sub
         
         ''' <summary>
         ''' Folder path kept as plain text, with an empty string as the default. Nothing here checks
