@@ -44,7 +44,7 @@ Public Class PlaybackTests
 
     ' Raises On<what> (MouseDown, MouseMove, MouseUp, MouseWheel, DoubleClick) as the left button does.
     Shared Sub Mouse(c As Control, what As String, Optional x As Integer = 5, Optional y As Integer = 5, Optional delta As Integer = 0)
-        Player.OnUi(Sub() GetType(Control).GetMethod("On" & what, Hidden).Invoke(c, New Object() {New MouseEventArgs(MouseButtons.Left, 1, x, y, delta)}))
+        Player.Raise(c, what, New MouseEventArgs(MouseButtons.Left, 1, x, y, delta))
     End Sub
 
     ' A fresh playlist of these files, added as the add commands do.

@@ -107,9 +107,18 @@ Friend Module Player
         Return file
     End Function
 
-    ''' <summary>Clicks a control as the user does (its OnClick).</summary>
+    ''' <summary>
+    ''' Raises an event of a control or component as Windows Forms does (its protected On… method),
+    ''' on the control's thread.
+    ''' </summary>
+    Friend Sub Raise(ByVal target As Object, ByVal name As String, ByVal e As EventArgs)
+        Dim raiser As Action = Sub() target.GetType().GetMethod("On" & name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
+        If TypeOf target Is Control AndAlso CType(target, Control).InvokeRequired Then CType(target, Control).Invoke(raiser) Else raiser()
+    End Sub
+
+    ''' <summary>Clicks a control as the user does.</summary>
     Friend Sub Click(ByVal target As Control)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, New Object() {EventArgs.Empty})
+        Raise(target, "Click", EventArgs.Empty)
     End Sub
 
     ''' <summary>Empties the playlist and stops what plays.</summary>

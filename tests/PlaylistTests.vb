@@ -5,13 +5,8 @@ Public Class PlaylistTests
         Return Player.OnUi(Function() w.PlaylistView.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(column).Text).ToArray())
     End Function
 
-    ''' <summary>Raises a control's event as Windows Forms does (its protected On… method).</summary>
-    Private Sub Raise(ByVal target As Control, ByVal name As String, ByVal e As EventArgs)
-        Player.OnUi(Sub() target.GetType().GetMethod("On" & name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, New Object() {e}))
-    End Sub
-
     Private Sub Drop(ByVal target As Control, ByVal ParamArray paths As String())
-        Raise(target, "DragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, paths), 0, 0, 0, DragDropEffects.All, DragDropEffects.All))
+        Player.Raise(target, "DragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, paths), 0, 0, 0, DragDropEffects.All, DragDropEffects.All))
     End Sub
 
     ''' <summary>A fresh folder with WAV files of the given names; their paths.</summary>
@@ -89,7 +84,7 @@ Public Class PlaylistTests
         Dim files As String() = Wavs("a.wav", "b.wav", "c.wav", "d.wav", "e.wav")
         Drop(w.PlaylistView, files)
         SelectRows(0, 1)
-        Raise(w.PlaylistView, "KeyDown", New KeyEventArgs(Keys.Delete))
+        Player.Raise(w.PlaylistView, "KeyDown", New KeyEventArgs(Keys.Delete))
         Assert.Equal(files.Skip(2), Rows())
         Assert.DoesNotContain(files(1), Saved())
         SelectRows(0)
@@ -110,11 +105,11 @@ Public Class PlaylistTests
         Dim selected As Func(Of Boolean)() = {Function() w.PlaylistView.SelectedIndices.Contains(0), Function() w.PlaylistView.SelectedIndices.Contains(2)}
         Player.OnUi(Sub() w.SearchBox.Text = "ROCK")
         Player.WaitFor(selected(0))
-        Raise(w.SearchBox, "KeyDown", New KeyEventArgs(Keys.F3))
+        Player.Raise(w.SearchBox, "KeyDown", New KeyEventArgs(Keys.F3))
         Player.WaitFor(selected(1))
         Player.OnUi(Sub() w.SearchNextButton.PerformClick())
         Player.WaitFor(selected(0))
-        Raise(w.SearchBox, "KeyPress", New KeyPressEventArgs(ChrW(13)))
+        Player.Raise(w.SearchBox, "KeyPress", New KeyPressEventArgs(ChrW(13)))
         Player.WaitFor(selected(1))
         Player.OnUi(Sub() w.PlaylistSearchButton.PerformClick())
         Dim form As Dialogs.PlaylistSearchForm = Player.OnUi(Function() Application.OpenForms.OfType(Of Dialogs.PlaylistSearchForm).Single())
@@ -178,9 +173,9 @@ Public Class PlaylistTests
         Dim files As String() = Wavs("b.wav", "c.wav", "a.wav")
         Drop(w.PlaylistView, files)
         Try
-            Raise(w.PlaylistView, "ColumnClick", New ColumnClickEventArgs(0))
+            Player.Raise(w.PlaylistView, "ColumnClick", New ColumnClickEventArgs(0))
             Assert.Equal({files(2), files(0), files(1)}, Rows())
-            Raise(w.PlaylistView, "ColumnClick", New ColumnClickEventArgs(0))
+            Player.Raise(w.PlaylistView, "ColumnClick", New ColumnClickEventArgs(0))
             Assert.Equal({files(1), files(0), files(2)}, Rows())
         Finally
             Player.OnUi(Sub() w.PlaylistView.ListViewItemSorter = Nothing)
@@ -205,11 +200,12 @@ Public Class PlaylistTests
             For c As Integer = 0 To 1
                 Dim before As Boolean = settings(c)()
                 For Each click As Integer In {1, 2}
-                    Player.OnUi(Sub() choices(c).PerformClick())
+                    Dim choice As ToolStripMenuItem = choices(c)
+                    Player.OnUi(Sub() choice.PerformClick())
                     Assert.Equal(before Xor click = 1, settings(c)())
                     If settings(c)() Then
                         shown.Clear()
-                        Raise(w.PlaylistView, If(c = 0, "ItemMouseHover", "MouseDown"), shows(c))
+                        Player.Raise(w.PlaylistView, If(c = 0, "ItemMouseHover", "MouseDown"), shows(c))
                         Player.WaitFor(Function() shown.Any(Function(t) t.Contains(song) AndAlso t.Contains("Artiste test")))
                     End If
                 Next

@@ -3,17 +3,13 @@
 Friend Module Gestures
     Friend Const Hidden As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
 
-    Friend Sub Raise(ByVal target As Object, ByVal name As String, ByVal e As EventArgs)
-        target.GetType().GetMethod(name, Hidden, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
-    End Sub
-
     Friend Sub Drag(ByVal c As Control, ByVal dx As Integer, ByVal dy As Integer)
         Dim state = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUIX11").GetField("MouseState", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
         state.SetValue(Nothing, MouseButtons.Left)
-        Raise(c, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
-        Raise(c, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 5 + dx, 5 + dy, 0))
+        Player.Raise(c, "MouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        Player.Raise(c, "MouseMove", New MouseEventArgs(MouseButtons.Left, 0, 5 + dx, 5 + dy, 0))
         state.SetValue(Nothing, MouseButtons.None)
-        Raise(c, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5 + dx, 5 + dy, 0))
+        Player.Raise(c, "MouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5 + dx, 5 + dy, 0))
     End Sub
 End Module
 
@@ -42,7 +38,7 @@ Public Class WindowTests
         Assert.Equal(0, Player.OnUi(Function() w.Top))
         ' Centred on the other screen (on the only one under xvfb-run), then back by a double-click on the title.
         Dim before = Player.OnUi(Function() Screen.FromControl(w).Bounds)
-        For Each act As Action In {Sub() w.ChangeScreenItem.PerformClick(), Sub() Gestures.Raise(w.TitleLabel, "OnDoubleClick", EventArgs.Empty)}
+        For Each act As Action In {Sub() w.ChangeScreenItem.PerformClick(), Sub() Player.Raise(w.TitleLabel, "DoubleClick", EventArgs.Empty)}
             Player.OnUi(act)
             Dim b = Player.OnUi(Function() w.Bounds), s = Player.OnUi(Function() Screen.FromControl(w))
             Assert.Equal(New Point(s.WorkingArea.Left + CInt((s.WorkingArea.Width - b.Width) / 2), s.WorkingArea.Top + CInt((s.WorkingArea.Height - b.Height) / 2)), b.Location)
@@ -56,7 +52,7 @@ Public Class WindowTests
         Dim w = Player.Window
         Player.OnUi(Sub() Player.Click(w.MinimizeButton))
         Assert.Equal({False, True}, Player.OnUi(Function() {w.Visible, w.TrayIcon.Visible}))
-        Player.OnUi(Sub() Gestures.Raise(w.TrayIcon, "OnDoubleClick", EventArgs.Empty))
+        Player.OnUi(Sub() Player.Raise(w.TrayIcon, "DoubleClick", EventArgs.Empty))
         Assert.Equal({True, False}, Player.OnUi(Function() {w.Visible, w.TrayIcon.Visible}))
         ' Quitting ends a program: one started apart, playing, its settings (under the domain's name) at their defaults.
         Dim configs = Function() Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "user.config", SearchOption.AllDirectories).Where(Function(f) f.Contains("started_")).ToArray()
