@@ -306,7 +306,7 @@ Partial Class MainWindow
         'TrayIcon
         '
         Me.TrayIcon.Icon = Me.Icon
-        Me.TrayIcon.Text = "GaldeTix 2"
+        Me.TrayIcon.Text = "Lecteur audio"
         '
         'PlaylistTooltip
         '
@@ -384,7 +384,7 @@ Partial Class MainWindow
         Me.AppTitleLabel.Location = New System.Drawing.Point(20, 0)
         Me.AppTitleLabel.Name = "AppTitleLabel"
         Me.AppTitleLabel.Size = New System.Drawing.Size(76, 22)
-        Me.AppTitleLabel.Text = "GaldeTix 2"
+        Me.AppTitleLabel.Text = "Lecteur audio"
         Me.AppTitleLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'TitleLabel
@@ -472,7 +472,7 @@ Partial Class MainWindow
         Me.TagDisplay.Location = New System.Drawing.Point(4, 4)
         Me.TagDisplay.Name = "TagDisplay"
         Me.TagDisplay.Size = New System.Drawing.Size(390, 22)
-        Me.TagDisplay.Text = "GaldeTix 2"
+        Me.TagDisplay.Text = "Lecteur audio"
         '
         'TimeDisplay
         '
@@ -1225,7 +1225,7 @@ Partial Class MainWindow
         Me.KeyPreview = True
         Me.Name = "MainWindow"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "GaldeTix 2"
+        Me.Text = "Lecteur audio"
         Me.BackPanel.ResumeLayout(False)
         Me.FrontPanel.ResumeLayout(False)
         Me.TitleBand.ResumeLayout(False)
