@@ -42,14 +42,6 @@ Namespace AxWMPLib
                 _p = p
             End Sub
 
-            Public Sub play()
-                _p.SetState(3)
-            End Sub
-
-            Public Sub pause()
-                _p.SetState(2)
-            End Sub
-
             Public Sub [stop]()
                 _p.SetState(1)
             End Sub

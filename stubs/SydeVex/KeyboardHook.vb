@@ -5,16 +5,7 @@ Namespace SydeVex.Utils.KeyboardHook
         Public Event KeyDown As KeyEventHandler
 
         Sub New()
-            Start()
-        End Sub
-
-        Public Sub Start()
-            [Stop]()
             Application.AddMessageFilter(Me)
-        End Sub
-
-        Public Sub [Stop]()
-            Application.RemoveMessageFilter(Me)
         End Sub
 
         ' WM_KEYDOWN, WM_SYSKEYDOWN: reported, never swallowed.
