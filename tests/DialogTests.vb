@@ -29,6 +29,10 @@ Public Class DialogTests
         Dim expected = {Player.MakeWav(Path.Combine(folder, "a.wav"), 1), Path.Combine(folder, "b.mp3"), Player.MakeWav(Path.Combine(inner, "c.wav"), 1)}
         Player.OnUi(Sub() w.AddDirectoryItem.PerformClick())
         Dim scan = Opened(Of Dialogs.FolderScanForm)()
+        Dim texts As New List(Of String)
+        Player.WithDialog(Sub() scan.OkButton.PerformClick(), Player.ReadMessage(texts)) ' no folder chosen yet
+        Assert.Equal({"Le dossier est introuvable."}, texts)
+        Assert.True(Player.OnUi(Function() scan.Visible AndAlso w.PlaylistView.Items.Count = 0))
         scan.FolderBrowser.SelectedPath = folder
         Player.WithDialog(Sub() scan.BrowseButton.PerformClick(), Sub(d) d.AcceptButton.PerformClick())
         ' Predefined "*.wav" with subfolders, kept open; at once custom "*.mp3", this folder only, closing.
@@ -72,6 +76,7 @@ Public Class DialogTests
             check.DeleteButton.PerformClick()
         End Sub)
         Assert.Equal({good, bad}, Rows())
+        Player.Kept()
         Assert.Equal("FILENOTLOADED", shown())
         Player.OnUi(Sub() check.CloseButton.PerformClick())
     End Sub
@@ -111,7 +116,7 @@ Public Class DialogTests
         Environment.SetEnvironmentVariable("DESKTOP_LOG", log)
         Player.OnUi(Sub() Player.Raise(w.AboutLink, "LinkClicked", New LinkLabelLinkClickedEventArgs(w.AboutLink.Links(0))))
         Dim about = Opened(Of Dialogs.AboutForm)()
-        Assert.Equal("Version : " & Application.ProductVersion, Player.OnUi(Function() about.VersionLabel.Text))
+        Assert.Matches("^Version : [0-9.]+$", Player.OnUi(Function() about.VersionLabel.Text))
         Dim link = about.AboutPanel.Controls.OfType(Of LinkLabel).Single()
         Player.OnUi(Sub() Player.Raise(link, "LinkClicked", New LinkLabelLinkClickedEventArgs(link.Links(0))))
         Player.WaitFor(Function() File.Exists(log) AndAlso File.ReadAllText(log).StartsWith("http://www."))

@@ -47,6 +47,13 @@ Public Class PlaybackTests
         Player.Raise(c, what, New MouseEventArgs(MouseButtons.Left, 1, x, y, delta))
     End Sub
 
+    ' A user's double-click, as Windows Forms orders it: down, up, down, double-click, up.
+    Shared Sub DoubleClick(c As Control, x As Integer)
+        For Each what In {"MouseDown", "MouseUp", "MouseDown", "DoubleClick", "MouseUp"}
+            Mouse(c, what, x)
+        Next
+    End Sub
+
     ' A fresh playlist of these files, added as the add commands do.
     Shared Sub Load(ParamArray files As String())
         Player.Reset()
@@ -235,7 +242,8 @@ Public Class PlaybackTests
         Assert.Equal(pan, Attr()(2))
         Assert.Equal("Balance : " & pan, Player.OnUi(Function() W.TooltipHelper.GetToolTip(W.BalanceSlider)))
         Assert.True(Player.OnUi(Function() W.TooltipHelper.InitialDelay) > 0)
-        Mouse(W.BalanceSlider, "DoubleClick")
+        DoubleClick(W.BalanceSlider, 100)
+        Assert.Equal(0, Player.OnUi(Function() W.BalanceSlider.Value))
         Assert.Equal(0, Attr()(2))
         Assert.Equal("Balance : 0", Player.OnUi(Function() W.TooltipHelper.GetToolTip(W.BalanceSlider)))
     End Sub
@@ -254,8 +262,10 @@ Public Class PlaybackTests
         Assert.InRange(Clock(), 0.8, 1.2)
         Click(W.TimeKeepCheckBox)
         Assert.Equal(66150, Attr()(0))
-        Mouse(W.FrequencySlider, "DoubleClick")
+        DoubleClick(W.FrequencySlider, 200)
+        Assert.Equal(0, Player.OnUi(Function() W.FrequencySlider.Value))
         Assert.Equal(44100, Attr()(0))
+        Assert.InRange(Clock(), 0.8, 1.2)
         Mouse(W.FrequencySlider, "MouseMove", 0)
         Press(W.FrequencyDefaultItem)
         Assert.Equal(0, Player.OnUi(Function() W.FrequencySlider.Value))
@@ -315,6 +325,7 @@ Public Class PlaybackTests
                         form.OkButton.PerformClick()
                     End Sub)
         Assert.Equal(If(choice = "Correct", {good, good}, If(choice = "Delete", {good}, {bad, good})), Player.OnUi(Function() W.PlaylistView.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()))
+        Player.Kept()
         Assert.False(Player.OnUi(Function() form.Visible))
     End Sub
 

@@ -79,6 +79,18 @@ Friend Module Player
                End Sub
     End Function
 
+    ''' <summary>The rows of the playlist saved for the next start.</summary>
+    Friend Function Saved() As String()
+        Return File.ReadAllLines(Path.Combine(Application.StartupPath, "saved_playlists", "load.m3u")).Skip(1).ToArray()
+    End Function
+
+    ''' <summary>Checks that the count above the playlist and the saved playlist both follow its rows.</summary>
+    Friend Sub Kept()
+        Dim rows As String() = OnUi(Function() Window.PlaylistView.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+        Assert.Equal(rows.Length & " fichier(s)", OnUi(Function() Window.FilesCountLabel.Text))
+        Assert.Equal(rows, Saved())
+    End Sub
+
     ''' <summary>The tests' data folder (tests/data), and a fresh working folder.</summary>
     Friend ReadOnly Property Data() As String
         Get

@@ -15,10 +15,6 @@ Public Class PlaylistTests
         Return names.Select(Function(n) Player.MakeWav(Path.Combine(folder, n), 0.2)).ToArray()
     End Function
 
-    Private Function Saved() As String
-        Return File.ReadAllText(Path.Combine(Application.StartupPath, "saved_playlists", "load.m3u"))
-    End Function
-
     Private Sub SelectRows(ByVal ParamArray indexes As Integer())
         Player.OnUi(Sub()
                         w.PlaylistView.SelectedItems.Clear()
@@ -49,6 +45,7 @@ Public Class PlaylistTests
             Player.Reset()
             Drop(target, folder)
             Assert.Equal(files, Rows().OrderBy(Function(r) r))
+            Player.Kept()
         Next
     End Sub
 

@@ -70,6 +70,8 @@ Partial Public Class ErrorDetailsForm
         ElseIf DeleteRadioButton.Checked Then
             _ParentListviewItem.Remove()
         End If
+        CType(Me.Owner, MainWindow).AutoSavePlaylist()
+        CType(Me.Owner, MainWindow).UpdateVisiblePlaylist()
         Me.Close()
     End Sub
 

@@ -58,6 +58,8 @@ Partial Public Class FileCheckForm
                 FileListGrid.Rows.RemoveAt(i)
             End If
         Next
+        CType(Me.Owner, MainWindow).AutoSavePlaylist()
+        CType(Me.Owner, MainWindow).UpdateVisiblePlaylist()
     End Sub
 
 End Class

@@ -49,6 +49,10 @@ Public Class FolderScanForm
     ''' worker, which adds them to the playlist.
     ''' </summary>
     Private Sub OkButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If Not IO.Directory.Exists(SelectedDirTextBox.Text) Then
+            MessageBox.Show("Le dossier est introuvable.")
+            Return
+        End If
         Dim pattern As String = If(CustomPatternRadio.Checked, CustomPatternTextBox.Text, PatternComboBox.Text)
         _selectedPaths.Clear()
         For Each p As String In pattern.Split(";"c)

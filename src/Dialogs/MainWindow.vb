@@ -1499,6 +1499,7 @@ Public Class MainWindow
             Next
 
             Me.AddFilesInPlaylist(listFichierAdd.ToArray(GetType(String)))
+            UpdateVisiblePlaylist()
 
             curFiles = Nothing
             dropedfile = Nothing
@@ -1826,7 +1827,7 @@ Public Class MainWindow
     End Sub
 
     ''' <summary>Rebuilds the text of the rows in view, and the files' count.</summary>
-    Private Sub UpdateVisiblePlaylist()
+    Friend Sub UpdateVisiblePlaylist()
         If Me.InvokeRequired Then
             Me.Invoke(New MethodInvoker(AddressOf UpdateVisiblePlaylist))
             Return
@@ -2007,7 +2008,7 @@ Public Class MainWindow
         End If
     End Sub
 
-    Private Sub AutoSavePlaylist()
+    Friend Sub AutoSavePlaylist()
         If Not File.Exists(Application.StartupPath & "\saved_playlists\") Then
             Directory.CreateDirectory(Application.StartupPath & "\saved_playlists\")
         End If

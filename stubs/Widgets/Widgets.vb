@@ -75,11 +75,6 @@ Namespace NineRays.Win.Widgets
             MyBase.OnMouseMove(e)
         End Sub
 
-        Protected Overrides Sub OnMouseUp(e As MouseEventArgs)
-            Track(e)
-            MyBase.OnMouseUp(e)
-        End Sub
-
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             Dim r As New Rectangle(0, Height \ 3, Math.Max(1, Width - 1), Math.Max(1, Height \ 3)), x = CInt(Fraction * r.Width)
             Using i As New SolidBrush(InactiveLedColor), g As New Drawing2D.LinearGradientBrush(r, StartColor, EndColor, 0F), a As New SolidBrush(ActiveLedColor), p As New Pen(ForeColor)
