@@ -66,6 +66,7 @@ Public Class PlaylistTests
     <InlineData("us-ascii")>
     <InlineData("utf-16")>
     <InlineData("utf-16BE")>
+    <InlineData("utf-32")>
     Public Sub M3uSkipsCommentsAndBlankLinesAndResolvesRelativeEntries(ByVal encoding As String)
         Player.Reset()
         Dim files As String() = Wavs("a.wav", "b.wav")

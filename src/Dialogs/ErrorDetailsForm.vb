@@ -18,7 +18,7 @@ Partial Public Class ErrorDetailsForm
 
         ' Ajoutez une initialisation quelconque après l'appel InitializeComponent().
         MessageBox.Show("Des arguments obligatoires ont été omis. Fermeture du gestionnaire d'erreurs de lecture.")
-        MyBase.Close()
+        AddHandler Me.Load, Sub() MyBase.Close() ' closed once shown: closing before that would dispose it
         AddHandler Me.Load, AddressOf pg
     End Sub
     ''' <summary>

@@ -36,9 +36,9 @@ Namespace Dialogs
         End Sub
 
         Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
-            ' With "Desc", "apple" sorts before "banana"; otherwise the arguments swap and
+            ' With "Asc", "apple" sorts before "banana"; with "Desc" the arguments swap and
             ' "banana" comes first.
-            If Me.mode = "Desc" Then
+            If Me.mode = "Asc" Then
                 Return String.Compare(CType(x, ListViewItem).SubItems(col).Text, CType(y, ListViewItem).SubItems(col).Text)
             Else
                 Return String.Compare(CType(y, ListViewItem).SubItems(col).Text, CType(x, ListViewItem).SubItems(col).Text)

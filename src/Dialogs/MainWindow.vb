@@ -69,7 +69,7 @@ Public Class MainWindow
     Public PlayerState As PlayerState2
     Public Shared PendingMessage As String
     Private Shared lastIndex As Integer = -1
-    Private sortMode As String = "Asc"
+    Private sortMode As String = "Desc"
 #End Region
 
 #Region "Constructeur de la classe"
@@ -318,6 +318,7 @@ Public Class MainWindow
         End Select
 
         txt = Nothing
+        fnt.Dispose()
         fnt = Nothing
         rect = Nothing
     End Sub
@@ -430,15 +431,18 @@ Public Class MainWindow
                 Dim bytSignature(4) As Byte
                 fs.Read(bytSignature, 0, 4)
 
-                If (bytSignature(0) = 239 And _
+                If bytSignature(0) = 239 And _
                     bytSignature(1) = 187 And _
-                    bytSignature(2) = 191) Or _
-                    (bytSignature(0) = 255 And bytSignature(1) = 254) Or _
-                    (bytSignature(0) = 254 And bytSignature(1) = 255) Or _
-                    (bytSignature(0) = 0 And bytSignature(1) = 0 And bytSignature(2) = 254 And bytSignature(3) = 255) Then
-
+                    bytSignature(2) = 191 Then
+                    retourEncod = Encoding.UTF8
+                ElseIf bytSignature(0) = 255 And bytSignature(1) = 254 And bytSignature(2) = 0 And bytSignature(3) = 0 Then
+                    retourEncod = Encoding.UTF32
+                ElseIf bytSignature(0) = 255 And bytSignature(1) = 254 Then
                     retourEncod = Encoding.Unicode
-
+                ElseIf bytSignature(0) = 254 And bytSignature(1) = 255 Then
+                    retourEncod = Encoding.BigEndianUnicode
+                ElseIf bytSignature(0) = 0 And bytSignature(1) = 0 And bytSignature(2) = 254 And bytSignature(3) = 255 Then
+                    retourEncod = New UTF32Encoding(True, True)
                 Else
                     retourEncod = System.Text.Encoding.Default
                 End If
@@ -1491,7 +1495,8 @@ Public Class MainWindow
                     For Each tmpFileExt As String In existingExtensions
                         tmpFileFind = tmpFileExt
                         curFiles = Directory.GetFiles(rootDir, tmpFileFind, SearchOption.AllDirectories)
-                        listFichierAdd.AddRange(curFiles)
+                        ' A three-letter pattern also matches longer extensions (*.aif finds .aiff), which have their own.
+                        listFichierAdd.AddRange(Array.FindAll(curFiles, Function(f) ("*" & Path.GetExtension(f)).Equals(tmpFileExt, StringComparison.OrdinalIgnoreCase)))
                     Next
                 Else
                     listFichierAdd.Add(rootDir)
