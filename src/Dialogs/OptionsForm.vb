@@ -26,13 +26,13 @@ Partial Public Class OptionsForm
         Dim prefixes() As String = {"AppearanceTitleBar", "AppearanceMain", "AppearancePlaylistBar", "AppearancePlaylist", "AppearanceButtons", "AppearanceGeneral", "AppearanceVolume", "General", "Playlist", "PlayingPreferences"}
         Dim pages() As String = {"Barre de titre", "Fenêtre principale", "Barre de la playlist", "Playlist", "Boutons", "Général", "Volume", "Général", "Playlist", "Lecture"}
         Dim bags() As PropertyContainer.PropertyTable = {bagAppearanceMainTitleBar, bagAppearanceMainWindow, bagAppearancePlaylistTitleBar, bagAppearancePlaylist, bagAppearanceButtons, bagAppearanceGeneral, bagAppearanceVolume, bagGeneralOptions, bagPlaylistOptions, bagPlayingPreferencesOptions}
-        For Each p As System.Configuration.SettingsProperty In App.Configuration.SettingsModule.Settings.Properties
+        For Each p As System.Configuration.SettingsProperty In My.Settings.Properties
             For i As Integer = 0 To prefixes.Length - 1
                 If p.Name.StartsWith("GP2Setting" & prefixes(i)) Then
                     Dim spec As New PropertyContainer.PropertySpec(p.Name.Substring(10 + prefixes(i).Length), p.PropertyType, pages(i), p.Name, Nothing)
                     spec.Tag = p.Name
                     bags(i).Properties.Add(spec)
-                    bags(i)(spec.Name) = App.Configuration.SettingsModule.Settings(p.Name)
+                    bags(i)(spec.Name) = My.Settings(p.Name)
                     Exit For
                 End If
             Next
@@ -54,14 +54,14 @@ Partial Public Class OptionsForm
     End Sub
 
     Private Sub Bags_SetValue(ByVal sender As Object, ByVal e As PropertyContainer.PropertySpecEventArgs) Handles bagAppearanceMainTitleBar.SetValue, bagAppearanceMainWindow.SetValue, bagAppearancePlaylistTitleBar.SetValue, bagAppearancePlaylist.SetValue, bagGeneralOptions.SetValue
-        App.Configuration.SettingsModule.Settings(e.Tag.ToString) = e.Value
+        My.Settings(e.Tag.ToString) = e.Value
     End Sub
 
     ''' <summary>
     ''' Cancel drops the edits not yet saved by reading the stored settings back.
     ''' </summary>
     Private Sub CancelButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CancelButton.Click
-        App.Configuration.SettingsModule.Settings.Reload()
+        My.Settings.Reload()
         MyBase.Close()
     End Sub
 #Region " Fenêtre des options "
@@ -118,26 +118,26 @@ Partial Public Class OptionsForm
     ''' in-memory settings as soon as the grid row is edited, before any Save.
     ''' </summary>
     Private Sub AppearanceButtons_SetValue(ByVal sender As Object, ByVal e As PropertyContainer.PropertySpecEventArgs) Handles bagAppearanceButtons.SetValue
-        App.Configuration.SettingsModule.Settings(e.Tag.ToString) = e.Value
+        My.Settings(e.Tag.ToString) = e.Value
     End Sub
     Private Sub AppearanceGeneral_SetValue(ByVal sender As Object, ByVal e As PropertyContainer.PropertySpecEventArgs) Handles bagAppearanceGeneral.SetValue
-        App.Configuration.SettingsModule.Settings(e.Tag.ToString) = e.Value
+        My.Settings(e.Tag.ToString) = e.Value
     End Sub
     Private Sub AppearanceVolume_SetValue(ByVal sender As Object, ByVal e As PropertyContainer.PropertySpecEventArgs) Handles bagAppearanceVolume.SetValue
-        App.Configuration.SettingsModule.Settings(e.Tag.ToString) = e.Value
+        My.Settings(e.Tag.ToString) = e.Value
     End Sub
     ''' <summary>
     ''' These handlers follow the same pattern as the appearance handlers: one setting is written
     ''' per edited row, keyed by e.Tag.
     ''' </summary>
     Private Sub PlayingPreferencesOptions_SetValue(ByVal sender As Object, ByVal e As PropertyContainer.PropertySpecEventArgs) Handles bagPlayingPreferencesOptions.SetValue
-        App.Configuration.SettingsModule.Settings(e.Tag.ToString) = e.Value
+        My.Settings(e.Tag.ToString) = e.Value
     End Sub
     Private Sub PlaylistOptions_SetValue(ByVal sender As Object, ByVal e As PropertyContainer.PropertySpecEventArgs) Handles bagPlaylistOptions.SetValue
-        App.Configuration.SettingsModule.Settings(e.Tag.ToString) = e.Value
+        My.Settings(e.Tag.ToString) = e.Value
     End Sub
     Private Sub FileTypesOptions_SetValue(ByVal sender As Object, ByVal e As PropertyContainer.PropertySpecEventArgs) Handles bagFileTypesOptions.SetValue
-        App.Configuration.SettingsModule.Settings(e.Tag.ToString) = e.Value
+        My.Settings(e.Tag.ToString) = e.Value
     End Sub
 
     ''' <summary>
@@ -145,7 +145,7 @@ Partial Public Class OptionsForm
     ''' the window open, so further edits can be made and saved again.
     ''' </summary>
     Private Sub ApplyButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ApplyButton.Click
-        App.Configuration.SettingsModule.Settings.Save()
+        My.Settings.Save()
     End Sub
 
 
@@ -154,7 +154,7 @@ Partial Public Class OptionsForm
     ''' through the handlers is stored before the window goes away.
     ''' </summary>
     Private Sub OkButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkButton.Click
-        App.Configuration.SettingsModule.Settings.Save()
+        My.Settings.Save()
         MyBase.Close()
 
     End Sub

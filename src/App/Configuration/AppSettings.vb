@@ -36,17 +36,17 @@ Namespace App.Configuration
 
         ''' <summary>
         ''' Shutdown handler attached by Default. It ignores its sender and event arguments. It
-        ''' saves only when AppHost.Application.SaveMySettingsOnExit is True, and then hands the
-        ''' work to SettingsModule.Settings.Save().
+        ''' saves only when My.Application.SaveMySettingsOnExit is True, and then hands the
+        ''' work to My.Settings.Save().
         ''' </summary>
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)> _
         Private Shared Sub AutoSaveSettings(ByVal sender As Global.System.Object, ByVal e As Global.System.EventArgs)
             ' When this flag is False, the handler writes nothing, so changes made during the
             ' session persist only if something calls Save explicitly.
-            If AppHost.Application.SaveMySettingsOnExit Then
-                ' The call goes through SettingsModule.Settings rather than Me, because the
+            If My.Application.SaveMySettingsOnExit Then
+                ' The call goes through My.Settings rather than Me, because the
                 ' handler is Shared and has no instance of its own to save.
-                SettingsModule.Settings.Save()
+                My.Settings.Save()
             End If
         End Sub
 #End Region
@@ -66,7 +66,7 @@ Namespace App.Configuration
                         ' the handler between the outer test and acquiring the lock. Dropping this
                         ' second test would allow a double AddHandler and a double save.
                         If Not addedHandler Then
-                            AddHandler AppHost.Application.Shutdown, AddressOf AutoSaveSettings
+                            AddHandler My.Application.Shutdown, AddressOf AutoSaveSettings
                             ' Set only after AddHandler has returned. If attaching throws, the
                             ' flag stays False and the next read of Default tries again.
                             addedHandler = True
