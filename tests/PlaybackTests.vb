@@ -6,7 +6,7 @@ Public Class PlaybackTests
 
     ' The playing channel (a private field: no control shows it): state (0 stopped, 1 playing, 3 paused), seconds, freq/volume/pan.
     Shared Function Chan() As Integer
-        Return CInt(GetType(Dialogs.MainWindow).GetField("_streamrimselectedchannel", Hidden).GetValue(W))
+        Return CInt(GetType(Dialogs.MainWindow).GetField("_playingChannel", Hidden).GetValue(W))
     End Function
 
     Shared Function Active() As Integer

@@ -20,7 +20,7 @@ Public Class MainWindow
     Public Const BaseQueryFlag As Long = 4096L
     Public Const DurationQueryFlag As Long = 4136L
 
-    Private _streamrimselectedchannel As Integer
+    Private _playingChannel As Integer
     Private auxChannel As Integer
     Private stopResult As Integer
     Private channelCount As Integer
@@ -53,7 +53,7 @@ Public Class MainWindow
     Friend WorkerTask As String
     Friend WithEvents KeyboardHook As SydeVex.Utils.KeyboardHook.KeyboardActivityHook
     Private UpdatePlaylistThread As System.Threading.Thread
-    Private myThread As System.Threading.Thread
+    Private playingThread As System.Threading.Thread
     Private _isPlayingFile As Boolean
     Private playlistIndex As Integer
     Friend Const AddFilesCommand As String = "ADD_MULTIPLE_FILES_IN_PLAYLIST"
@@ -397,8 +397,8 @@ Public Class MainWindow
 
 #Region "Form Closing"
     Private Sub MainWindow_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
-        stopResult = CInt(Bass.BASS_ChannelStop(_streamrimselectedchannel))
-        Bass.BASS_StreamFree(_streamrimselectedchannel)
+        stopResult = CInt(Bass.BASS_ChannelStop(_playingChannel))
+        Bass.BASS_StreamFree(_playingChannel)
         Bass.BASS_Stop()
         Bass.BASS_Free()
         Dispose()
@@ -412,7 +412,7 @@ Public Class MainWindow
         If IsExiting Then Return
         IsExiting = True
         PlayerState = PlayerState2.StopRequested
-        If myThread IsNot Nothing AndAlso myThread.IsAlive Then myThread.Abort()
+        If playingThread IsNot Nothing AndAlso playingThread.IsAlive Then playingThread.Abort()
         TrayIcon.Visible = False
         MainWindow_Closing(Me, New System.ComponentModel.CancelEventArgs())
         Application.Exit()
@@ -579,7 +579,7 @@ Public Class MainWindow
     ''' tooltip's delay.
     ''' </summary>
     Private Sub S_LoadDelayedToolTip()
-        Bass.BASS_ChannelSetAttributes(_streamrimselectedchannel, -1, -1, BalanceSlider.Value)
+        Bass.BASS_ChannelSetAttributes(_playingChannel, -1, -1, BalanceSlider.Value)
         TooltipHelper.SetToolTip(BalanceSlider, "Balance : " & BalanceSlider.Value.ToString)
     End Sub
 
@@ -762,7 +762,7 @@ Public Class MainWindow
 
     Private Sub PositionBar_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         bMouseSliderDown = False
-        Bass.BASS_ChannelSetPosition(_streamrimselectedchannel, Bass.BASS_ChannelSeconds2Bytes(_streamrimselectedchannel, PositionSlider.Value))
+        Bass.BASS_ChannelSetPosition(_playingChannel, Bass.BASS_ChannelSeconds2Bytes(_playingChannel, PositionSlider.Value))
     End Sub
 
 #End Region
@@ -772,10 +772,10 @@ Public Class MainWindow
     Friend Sub SLoadFilename(ByVal filename As String, Optional ByVal modePlaylist As Integer = 0)
         Try
             Try
-                If myThread IsNot Nothing Then
-                    If myThread.IsAlive Then
+                If playingThread IsNot Nothing Then
+                    If playingThread.IsAlive Then
                         PlayerState = PlayerState2.StopRequested
-                        myThread.Abort()
+                        playingThread.Abort()
                     End If
                 End If
 
@@ -783,11 +783,11 @@ Public Class MainWindow
             Catch eX As Exception
 
             Finally
-                myThread = New System.Threading.Thread(AddressOf PlaySong)
-                myThread.Name = "Playing thread"
-                myThread.IsBackground = True
+                playingThread = New System.Threading.Thread(AddressOf PlaySong)
+                playingThread.Name = "Playing thread"
+                playingThread.IsBackground = True
                 PlayerState = PlayerState2.Playing
-                myThread.Start(filename & "|" & modePlaylist)
+                playingThread.Start(filename & "|" & modePlaylist)
             End Try
         Catch outerEx As Exception
 
@@ -834,14 +834,14 @@ Public Class MainWindow
         If ReversePlayCheckBox.Checked Then
             auxChannel = BassFx.BASS_FX_ReverseCreate(auxChannel, 2, BASSStream.BASS_STREAM_DECODE Or BASSStream.BASS_FX_FREESOURCE)
         End If
-        _streamrimselectedchannel = BassFx.BASS_FX_TempoCreate(auxChannel, BASSStream.BASS_FX_FREESOURCE Or speakers(SpeakerCountBox.SelectedIndex))
-        sampleRate = AddFilesKHzBapsDureeBass_ex(strFileName, _streamrimselectedchannel)
-        channelCount = Bass.BASS_ChannelGetInfo(_streamrimselectedchannel).chans
-        If CLng(args(1)) > 0 Then Bass.BASS_ChannelSetPosition(_streamrimselectedchannel, CLng(args(1)))
-        Bass.BASS_ChannelSetAttributes(_streamrimselectedchannel, -1, VolumeKnob.Value, BalanceSlider.Value)
+        _playingChannel = BassFx.BASS_FX_TempoCreate(auxChannel, BASSStream.BASS_FX_FREESOURCE Or speakers(SpeakerCountBox.SelectedIndex))
+        sampleRate = AddFilesKHzBapsDureeBass_ex(strFileName, _playingChannel)
+        channelCount = Bass.BASS_ChannelGetInfo(_playingChannel).chans
+        If CLng(args(1)) > 0 Then Bass.BASS_ChannelSetPosition(_playingChannel, CLng(args(1)))
+        Bass.BASS_ChannelSetAttributes(_playingChannel, -1, VolumeKnob.Value, BalanceSlider.Value)
         ApplyFrequency()
 
-        Dim totalSeconds As Double = Bass.BASS_ChannelBytes2Seconds(_streamrimselectedchannel, Bass.BASS_ChannelGetLength(_streamrimselectedchannel))
+        Dim totalSeconds As Double = Bass.BASS_ChannelBytes2Seconds(_playingChannel, Bass.BASS_ChannelGetLength(_playingChannel))
         Dim rates As String = AddFilesKHzBass(strFileName).ToString & " " & (sampleRate \ 1000).ToString
         OnUi(Sub()
                  Dim title As String = New FileInfo(strFileName).Name
@@ -856,10 +856,10 @@ Public Class MainWindow
                  TitleTimer.Start()
              End Sub)
 
-        Bass.BASS_ChannelPlay(_streamrimselectedchannel, False)
+        Bass.BASS_ChannelPlay(_playingChannel, False)
         _isPlayingFile = True
         OnUi(Sub()
-                 If EqualizerForm IsNot Nothing Then EqualizerForm.Channel = _streamrimselectedchannel
+                 If EqualizerForm IsNot Nothing Then EqualizerForm.Channel = _playingChannel
                  RefreshPluginForms()
              End Sub)
 
@@ -873,10 +873,10 @@ Public Class MainWindow
                 Case PlayerState2.PauseRequested, PlayerState2.ResumeRequested
                     UpdatePlayerState(PlayerState)
             End Select
-            If Bass.BASS_ChannelIsActive(_streamrimselectedchannel) = BASSActive.BASS_ACTIVE_STOPPED Then Exit Do
+            If Bass.BASS_ChannelIsActive(_playingChannel) = BASSActive.BASS_ACTIVE_STOPPED Then Exit Do
 
-            Dim seconds As Double = Bass.BASS_ChannelBytes2Seconds(_streamrimselectedchannel, Bass.BASS_ChannelGetPosition(_streamrimselectedchannel))
-            Dim level As Integer = Bass.BASS_ChannelGetLevel(_streamrimselectedchannel)
+            Dim seconds As Double = Bass.BASS_ChannelBytes2Seconds(_playingChannel, Bass.BASS_ChannelGetPosition(_playingChannel))
+            Dim level As Integer = Bass.BASS_ChannelGetLevel(_playingChannel)
             Dim levelLeft As Integer = level And &HFFFF
             Dim levelRight As Integer = (level >> 16) And &HFFFF
             If Environment.TickCount - peakTick > My.Settings.GP2SettingGeneralVuMetersPeakResolution Then
@@ -932,9 +932,9 @@ Public Class MainWindow
 
     Private Sub StopPlayback()
         _isPlayingFile = False
-        stopResult = CInt(Bass.BASS_ChannelStop(_streamrimselectedchannel))
-        Bass.BASS_StreamFree(_streamrimselectedchannel)
-        _streamrimselectedchannel = 0
+        stopResult = CInt(Bass.BASS_ChannelStop(_playingChannel))
+        Bass.BASS_StreamFree(_playingChannel)
+        _playingChannel = 0
         OnUi(Sub()
                  TitleTimer.Stop()
                  TimeDisplay.Text = "00:00"
@@ -950,10 +950,10 @@ Public Class MainWindow
 
     Private Sub TogglePause()
         If PlayerState = PlayerState2.Paused Then
-            Bass.BASS_ChannelPause(_streamrimselectedchannel)
+            Bass.BASS_ChannelPause(_playingChannel)
             OnUi(AddressOf TitleTimer.Stop)
         Else
-            Bass.BASS_ChannelPlay(_streamrimselectedchannel, False)
+            Bass.BASS_ChannelPlay(_playingChannel, False)
             OnUi(AddressOf TitleTimer.Start)
         End If
     End Sub
@@ -1016,7 +1016,7 @@ Public Class MainWindow
     Private Sub VolumeKnob_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         volumeLevel = VolumeKnob.Value
         VolumeLabel.Text = VolumeKnob.Value.ToString & " %"
-        Bass.BASS_ChannelSetAttributes(_streamrimselectedchannel, -1, VolumeKnob.Value, -101)
+        Bass.BASS_ChannelSetAttributes(_playingChannel, -1, VolumeKnob.Value, -101)
     End Sub
 
     Private Sub VolumeKnob_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
@@ -1031,14 +1031,14 @@ Public Class MainWindow
     Private Sub ApplyFrequency()
         Dim percent As Integer = FrequencySlider.Value
         If PitchKeepCheckBox.Checked Then
-            BassFx.BASS_FX_TempoSet(_streamrimselectedchannel, percent, 0, 0)
-            Bass.BASS_ChannelSetAttributes(_streamrimselectedchannel, 0, -1, -101)
+            BassFx.BASS_FX_TempoSet(_playingChannel, percent, 0, 0)
+            Bass.BASS_ChannelSetAttributes(_playingChannel, 0, -1, -101)
         ElseIf TimeKeepCheckBox.Checked Then
-            BassFx.BASS_FX_TempoSet(_streamrimselectedchannel, 0, 0, CSng(12 * Math.Log(1 + percent / 100, 2)))
-            Bass.BASS_ChannelSetAttributes(_streamrimselectedchannel, 0, -1, -101)
+            BassFx.BASS_FX_TempoSet(_playingChannel, 0, 0, CSng(12 * Math.Log(1 + percent / 100, 2)))
+            Bass.BASS_ChannelSetAttributes(_playingChannel, 0, -1, -101)
         Else
-            BassFx.BASS_FX_TempoSet(_streamrimselectedchannel, 0, 0, 0)
-            Bass.BASS_ChannelSetAttributes(_streamrimselectedchannel, sampleRate * (100 + percent) \ 100, -1, -101)
+            BassFx.BASS_FX_TempoSet(_playingChannel, 0, 0, 0)
+            Bass.BASS_ChannelSetAttributes(_playingChannel, sampleRate * (100 + percent) \ 100, -1, -101)
         End If
     End Sub
 
@@ -1933,14 +1933,14 @@ Public Class MainWindow
 #Region "Evenement sur bouton playlist"
     Private Sub CmdPlaylistNext_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PlaylistNextButton.Click
         PlayerState = PlayerState2.PreviousRequested
-        If myThread Is Nothing OrElse Not myThread.IsAlive Then
+        If playingThread Is Nothing OrElse Not playingThread.IsAlive Then
             play_next()
         End If
     End Sub
 
     Private Sub CmdPlaylistPrevious_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PlaylistPreviousButton.Click
         PlayerState = PlayerState2.NextRequested
-        If myThread Is Nothing OrElse Not myThread.IsAlive Then
+        If playingThread Is Nothing OrElse Not playingThread.IsAlive Then
             play_previous()
         End If
     End Sub
@@ -1948,7 +1948,7 @@ Public Class MainWindow
 
     Private Sub BtnFX_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles FxButton.Click
         If EmbeddedHandle = 0 Then
-            EqualizerForm = New VstPluginListForm(_streamrimselectedchannel, CInt(Me.Handle))
+            EqualizerForm = New VstPluginListForm(_playingChannel, CInt(Me.Handle))
             EmbeddedHandle = CInt(EqualizerForm.Handle)
             EqualizerForm.Show()
         Else
@@ -2008,8 +2008,8 @@ Public Class MainWindow
     End Sub
 
     Private Sub Chk_ReversePlay_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReversePlayCheckBox.CheckedChanged
-        If _isPlayingFile And Not (_streamrimselectedchannel = 0) Then
-            SLoadFilename(CurrentFilePath, CInt(Bass.BASS_ChannelGetPosition(_streamrimselectedchannel)))
+        If _isPlayingFile And Not (_playingChannel = 0) Then
+            SLoadFilename(CurrentFilePath, CInt(Bass.BASS_ChannelGetPosition(_playingChannel)))
         End If
     End Sub
 
