@@ -193,11 +193,11 @@ Public Class PlaybackTests
     End Sub
 
     ' A request (PlayerState2) found by the playing thread, row 1 of 3 playing or paused: the row,
-    ' state and channel (0 stopped, 1 playing, 3 paused) after. The Next button asks PreviousRequested.
+    ' state and channel (0 stopped, 1 playing, 3 paused) after.
     <Theory>
     <InlineData(False, "ResumeRequested", 1, "Playing", 1)>
     <InlineData(True, "StopRequested", 1, "StopRequested", 0)>
-    <InlineData(True, "PreviousRequested", 2, "Playing", 1)>
+    <InlineData(True, "NextRequested", 2, "Playing", 1)>
     Public Sub ThePlayingThreadActsOnTheRequests(paused As Boolean, given As String, row As Integer, after As String, channel As Integer)
         Load(Wavs(5, 5, 5))
         Play(1)

@@ -867,7 +867,7 @@ Public Class MainWindow
         Dim peakTick As Integer = Environment.TickCount
         Do
             Select Case PlayerState
-                Case PlayerState2.StopRequested, PlayerState2.PreviousRequested, PlayerState2.NextRequested
+                Case PlayerState2.StopRequested, PlayerState2.NextRequested, PlayerState2.PreviousRequested
                     ProcessPlayerState(PlayerState)
                     Return
                 Case PlayerState2.PauseRequested, PlayerState2.ResumeRequested
@@ -1092,11 +1092,11 @@ Public Class MainWindow
                 StopPlayback()
             Case PlayerState2.PauseRequested, PlayerState2.Paused, PlayerState2.ResumeRequested
 
-            Case PlayerState2.PreviousRequested
+            Case PlayerState2.NextRequested
                 StopPlayback()
                 PlayerState = PlayerState2.Playing
                 play_next()
-            Case PlayerState2.NextRequested
+            Case PlayerState2.PreviousRequested
                 StopPlayback()
                 PlayerState = PlayerState2.Playing
                 play_previous()
@@ -1932,14 +1932,14 @@ Public Class MainWindow
 
 #Region "Evenement sur bouton playlist"
     Private Sub CmdPlaylistNext_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PlaylistNextButton.Click
-        PlayerState = PlayerState2.PreviousRequested
+        PlayerState = PlayerState2.NextRequested
         If playingThread Is Nothing OrElse Not playingThread.IsAlive Then
             play_next()
         End If
     End Sub
 
     Private Sub CmdPlaylistPrevious_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PlaylistPreviousButton.Click
-        PlayerState = PlayerState2.NextRequested
+        PlayerState = PlayerState2.PreviousRequested
         If playingThread Is Nothing OrElse Not playingThread.IsAlive Then
             play_previous()
         End If
@@ -2157,8 +2157,8 @@ Public Class MainWindow
         PauseRequested = 4
         Paused = 8
         ResumeRequested = 16
-        PreviousRequested = 32
-        NextRequested = 64
+        NextRequested = 32
+        PreviousRequested = 64
     End Enum
 End Class
 End Namespace
