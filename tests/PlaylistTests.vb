@@ -132,7 +132,7 @@ Public Class PlaylistTests
                         End Sub)
             Assert.Equal({"Artiste test ~ Chanson test"}, Rows(1))
             Assert.Equal({"<ARTIST> <SEP> <TITLE>", "~"}, {My.Settings.GP2SettingPlaylistDisplayMask, My.Settings.GP2SettingPlaylistDisplayMaskSep})
-            Player.WithDialog(Sub() w.HideItem.PerformClick(), Player.ReadMessage(texts))
+            Player.WithDialog(Sub() w.MaskHelpItem.PerformClick(), Player.ReadMessage(texts))
             Assert.Contains("<TITLE>", texts(0))
         Finally
             Player.OnUi(Sub()

@@ -115,7 +115,7 @@ Partial Class MainWindow
     Friend WithEvents Separator3 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ValidateItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Separator4 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents HideItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MaskHelpItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Separator5 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents SeparatorsItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents IconPicture As System.Windows.Forms.PictureBox
@@ -262,7 +262,7 @@ Partial Class MainWindow
         Me.MaskItem = New System.Windows.Forms.ToolStripMenuItem
         Me.MaskValueBox = New System.Windows.Forms.ToolStripTextBox
         Me.ValidateItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.HideItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.MaskHelpItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ShowTooltipsItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ShowTooltipOnHoverItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ShowTooltipOnMiddleClickItem = New System.Windows.Forms.ToolStripMenuItem
@@ -1137,7 +1137,7 @@ Partial Class MainWindow
         '
         'PlaylistOptionsItem
         '
-        Me.PlaylistOptionsItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SeparatorsItem, Me.MaskItem, Me.ValidateItem, Me.Separator7, Me.HideItem, Me.Separator8, Me.ShowTooltipsItem})
+        Me.PlaylistOptionsItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SeparatorsItem, Me.MaskItem, Me.ValidateItem, Me.Separator7, Me.MaskHelpItem, Me.Separator8, Me.ShowTooltipsItem})
         Me.PlaylistOptionsItem.Name = "PlaylistOptionsItem"
         Me.PlaylistOptionsItem.Text = "Options"
         '
@@ -1167,10 +1167,10 @@ Partial Class MainWindow
         Me.ValidateItem.Name = "ValidateItem"
         Me.ValidateItem.Text = "Valider"
         '
-        'HideItem
+        'MaskHelpItem
         '
-        Me.HideItem.Name = "HideItem"
-        Me.HideItem.Text = "Aide sur les masques"
+        Me.MaskHelpItem.Name = "MaskHelpItem"
+        Me.MaskHelpItem.Text = "Aide sur les masques"
         '
         'ShowTooltipsItem
         '

@@ -2037,7 +2037,7 @@ Public Class MainWindow
         ShowFileMenu()
     End Sub
 
-    Private Sub MenuPlaylistOptionsAidemasques_Click(ByVal sender As Object, ByVal e As EventArgs) Handles HideItem.Click
+    Private Sub MenuPlaylistOptionsAidemasques_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MaskHelpItem.Click
         MsgBox("Dans la zone de texte, écrivez le format d'affichage de la playlist comme vous voudriez le voir." & vbCrLf & vbCrLf & _
                "Les mots suivants seront remplacés par leurs valeurs respectives :" & vbCrLf & vbCrLf & _
                "<NUM>" & vbTab & vbTab & ": Position dans la playlist" & vbCrLf & _
