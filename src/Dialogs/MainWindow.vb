@@ -842,7 +842,7 @@ Public Class MainWindow
         ApplyFrequency()
 
         Dim totalSeconds As Double = Bass.BASS_ChannelBytes2Seconds(_playingChannel, Bass.BASS_ChannelGetLength(_playingChannel))
-        Dim rates As String = AddFilesKHzBass(strFileName).ToString & " " & (sampleRate \ 1000).ToString
+        Dim rates As String = AddFilesKBpsBass(strFileName).ToString & " " & (sampleRate \ 1000).ToString
         OnUi(Sub()
                  Dim title As String = New FileInfo(strFileName).Name
                  If CurrentTrackIndex < PlaylistView.Items.Count AndAlso PlaylistView.Items(CurrentTrackIndex).Text = strFileName Then
@@ -1541,7 +1541,7 @@ Public Class MainWindow
 #Region "Add_Files_In_Playlist"
 
 #Region "Getting Bpm Infos"
-    Private Function AddFilesKHzBass(ByVal StrFilename As String) As Integer
+    Private Function AddFilesKBpsBass(ByVal StrFilename As String) As Integer
         Dim tmp_Handle_chan As Integer
         If GetExtension(StrFilename).ToLower = ".wma" Then
             tmp_Handle_chan = BassWma.BASS_WMA_StreamCreateFile(StrFilename, 0, 0, BASSStream.BASS_UNICODE Or BASSStream.BASS_STREAM_AUTOFREE)
@@ -1926,7 +1926,7 @@ Public Class MainWindow
         Bass.BASS_StreamFree(handle)
         MsgBox("Fichier : " & strFileName & vbCrLf & _
                "Fréquence : " & AddFilesKHzBapsDureeBass(strFileName) & " Hz" & vbCrLf & _
-               "Débit : " & AddFilesKHzBass(strFileName) & " kbps" & vbCrLf & _
+               "Débit : " & AddFilesKBpsBass(strFileName) & " kbps" & vbCrLf & _
                "Durée : " & TimeSpan.FromSeconds(Math.Max(0, Math.Round(seconds))).ToString, MsgBoxStyle.Information, "Infos debug")
     End Sub
 
