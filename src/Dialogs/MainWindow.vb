@@ -17,8 +17,8 @@ Public Class MainWindow
 #End Region
 
 #Region "Variables"
-    Public Const BaseQueryFlag As Long = 4096L
-    Public Const DurationQueryFlag As Long = 4136L
+    Public Const LVM_FIRST As Long = 4096L
+    Public Const LVM_GETCOUNTPERPAGE As Long = 4136L
 
     Private _playingChannel As Integer
     Private auxChannel As Integer
@@ -279,7 +279,7 @@ Public Class MainWindow
 #End Region
 
     Public Function QueryWindowValue(ByVal windowHandle As Long) As Long
-        Dim result As Integer = SendMessage(CInt(windowHandle), CInt(DurationQueryFlag), 0, 0)
+        Dim result As Integer = SendMessage(CInt(windowHandle), CInt(LVM_GETCOUNTPERPAGE), 0, 0)
         If result <= 0 Then
             result = lastTrackCount
         Else
