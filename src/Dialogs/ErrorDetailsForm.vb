@@ -3,10 +3,10 @@ Partial Public Class ErrorDetailsForm
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' _FileNotFound holds the readable message returned by msgErrors, not a path, while
+    ''' _ErrMessage holds the readable message returned by msgErrors, while
     ''' _ErrDescription keeps the raw code that message came from.
     ''' </summary>
-    Dim _FileNotFound As String
+    Dim _ErrMessage As String
     Dim _ErrDescription As String
     Dim _Correction As String
     Dim _ParentListviewItem As ListViewItem
@@ -31,7 +31,7 @@ Partial Public Class ErrorDetailsForm
 
         ' Ajoutez une initialisation quelconque après l'appel InitializeComponent().
         _ErrDescription = ErrDescr
-        _FileNotFound = msgErrors(ErrDescr)
+        _ErrMessage = msgErrors(ErrDescr)
         _Correction = "Aucun"
         _ParentListviewItem = Nothing
         AddHandler Me.Load, AddressOf pg
@@ -42,7 +42,7 @@ Partial Public Class ErrorDetailsForm
 
         ' Ajoutez une initialisation quelconque après l'appel InitializeComponent().
         _ErrDescription = ErrDescr
-        _FileNotFound = msgErrors(ErrDescr)
+        _ErrMessage = msgErrors(ErrDescr)
         ' SubItems(0) is the list item's own text, which becomes the proposed correction. Lvw must
         ' not be Nothing here.
         _Correction = Lvw.SubItems(0).Text
@@ -51,7 +51,7 @@ Partial Public Class ErrorDetailsForm
     End Sub
 
     Private Sub pg(ByVal sender As Object, ByVal e As System.EventArgs)
-        DescriptionLabel.Text = _FileNotFound
+        DescriptionLabel.Text = _ErrMessage
         ReasonLabel.Text = "Code d'erreur : " & _ErrDescription
         PathTextBox.Text = _Correction
     End Sub
