@@ -12,7 +12,7 @@ Namespace Dialogs
             ' InitializeComponent must run before the AddHandler calls, which need HelpMenuItem
             ' and VideoPlayer to exist.
             Call InitializeComponent()
-            Call ConstructorProblem()
+            Call SetPaintStyles()
             Call Initialisation()
             AddHandler Me.FormClosing, AddressOf MainForm_FormClosing
             AddHandler HelpMenuItem.Click, AddressOf HelpMenuItem_Click
@@ -24,7 +24,7 @@ Namespace Dialogs
             ' Stored first so it is already set when Load builds the title.
             Me.fichiervideo = texte
             Call InitializeComponent()
-            Call ConstructorProblem()
+            Call SetPaintStyles()
             Call Initialisation()
             AddHandler Me.FormClosing, AddressOf MainForm_FormClosing
             AddHandler HelpMenuItem.Click, AddressOf HelpMenuItem_Click
@@ -33,7 +33,7 @@ Namespace Dialogs
 
         ' Ceci règle le scintillement
 
-        Private Sub ConstructorProblem()
+        Private Sub SetPaintStyles()
             ' UserPaint, AllPaintingInWmPaint and DoubleBuffer make the form paint in one buffered
             ' pass; Opaque skips the background erase and ResizeRedraw repaints the whole form on
             ' resize.
