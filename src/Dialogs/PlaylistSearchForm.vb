@@ -9,7 +9,7 @@ Partial Public Class PlaylistSearchForm
     Public Sub New()
         InitializeComponent()
         ListViewFichier = My.Forms.MainWindow.PlaylistView
-        AddHandler Me.FormClosing, AddressOf SearchForm_FormClosing
+        AddHandler Me.FormClosing, AddressOf PlaylistSearchForm_FormClosing
     End Sub
 
     ''' <summary>
@@ -18,7 +18,7 @@ Partial Public Class PlaylistSearchForm
     Private Sub SearchTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SearchTextBox.TextChanged
         If _searchThread IsNot Nothing Then _searchThread.Abort()
         _text = SearchTextBox.Text.ToLower
-        _searchThread = New Threading.Thread(AddressOf LauncListViewAfterSearch)
+        _searchThread = New Threading.Thread(AddressOf LaunchListViewAfterSearch)
         _searchThread.IsBackground = True
         _searchThread.Start()
     End Sub
@@ -44,7 +44,7 @@ Partial Public Class PlaylistSearchForm
     ''' Any exception raised while refreshing the list after the search is swallowed, so nothing
     ''' reaches the caller.
     ''' </summary>
-    Private Sub LauncListViewAfterSearch()
+    Private Sub LaunchListViewAfterSearch()
         Try
             __n6b86b273ff34fce19d6b804e(Me.ListViewFichier)
         Catch ex As Exception
@@ -55,7 +55,7 @@ Partial Public Class PlaylistSearchForm
     ''' Stops the background search when the window closes. The empty Catch also absorbs the error
     ''' raised when no thread was ever assigned.
     ''' </summary>
-    Private Sub SearchForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub PlaylistSearchForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
         Try
             _searchThread.Abort()
         Catch ex As Exception
