@@ -64,7 +64,7 @@ Public Class AboutForm
 
     Private Sub AboutForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Replaces the designer's "Version : " text with the application's ProductVersion.
-        VersionLabel.Text = "Version : " & System.Windows.Forms.Application.ProductVersion.ToString()
+        VersionLabel.Text = "Version : " & System.Windows.Forms.Application.ProductVersion
     End Sub
 End Class
 End Namespace

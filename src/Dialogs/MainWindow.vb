@@ -292,32 +292,30 @@ Public Class MainWindow
     Public Shared Sub CustomDrawForm(ByVal strText As String, ByVal e As System.Windows.Forms.DrawItemEventArgs)
         Dim rect As Rectangle
         Dim fnt As Font
-        Dim txt As String = strText
         fnt = New Font("Arial", 11.0F, FontStyle.Bold, GraphicsUnit.Pixel)
         rect = e.Bounds
 
         Select Case e.State
             Case DrawItemState.Checked Or DrawItemState.NoAccelerator
                 e.Graphics.FillRectangle(Brushes.WhiteSmoke, rect)
-                e.Graphics.DrawString("√ " & vbTab & txt, fnt, Brushes.Black, e.Bounds.X, e.Bounds.Y)
+                e.Graphics.DrawString("√ " & vbTab & strText, fnt, Brushes.Black, e.Bounds.X, e.Bounds.Y)
             Case DrawItemState.Disabled Or DrawItemState.Grayed Or DrawItemState.NoAccelerator
                 e.Graphics.FillRectangle(Brushes.Gray, rect)
-                e.Graphics.DrawString(txt & vbTab & "[indisponible]", fnt, Brushes.WhiteSmoke, e.Bounds.X, e.Bounds.Y)
+                e.Graphics.DrawString(strText & vbTab & "[indisponible]", fnt, Brushes.WhiteSmoke, e.Bounds.X, e.Bounds.Y)
             Case DrawItemState.NoAccelerator Or DrawItemState.Selected
                 e.Graphics.FillRectangle(Brushes.CornflowerBlue, rect)
-                e.Graphics.DrawString(txt, fnt, Brushes.WhiteSmoke, e.Bounds.X, e.Bounds.Y)
+                e.Graphics.DrawString(strText, fnt, Brushes.WhiteSmoke, e.Bounds.X, e.Bounds.Y)
             Case DrawItemState.Checked Or DrawItemState.NoAccelerator Or DrawItemState.Selected
                 e.Graphics.FillRectangle(Brushes.WhiteSmoke, rect)
-                e.Graphics.DrawString("√" & vbTab & txt, fnt, Brushes.CornflowerBlue, e.Bounds.X, e.Bounds.Y)
+                e.Graphics.DrawString("√" & vbTab & strText, fnt, Brushes.CornflowerBlue, e.Bounds.X, e.Bounds.Y)
             Case DrawItemState.Disabled Or DrawItemState.Grayed Or DrawItemState.NoAccelerator Or DrawItemState.Selected
                 e.Graphics.FillRectangle(Brushes.Gray, rect)
-                e.Graphics.DrawString(txt & vbTab & "[indisponible]", fnt, Brushes.WhiteSmoke, e.Bounds.X, e.Bounds.Y)
+                e.Graphics.DrawString(strText & vbTab & "[indisponible]", fnt, Brushes.WhiteSmoke, e.Bounds.X, e.Bounds.Y)
             Case Else
                 e.Graphics.FillRectangle(Brushes.Black, rect)
-                e.Graphics.DrawString(txt, fnt, Brushes.WhiteSmoke, e.Bounds.X, e.Bounds.Y)
+                e.Graphics.DrawString(strText, fnt, Brushes.WhiteSmoke, e.Bounds.X, e.Bounds.Y)
         End Select
 
-        txt = Nothing
         fnt.Dispose()
         fnt = Nothing
         rect = Nothing
@@ -1327,12 +1325,10 @@ Public Class MainWindow
 
 #Region "Click sur item du menu du systray"
     Private Sub MenuItemMiniToUp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MiniToUpItem.Click
-        Dim t As Integer
         Dim currentScreen As Screen = Screen.FromHandle(Me.Handle) 'On determine sur quelle ecran est la playlist
         Left = currentScreen.WorkingArea.Left + (currentScreen.WorkingArea.Width - Me.Width) / 2
         DoPosWindow()
         Location = New Point(Me.Left, 0)
-        t = 0
         currentScreen = Nothing
     End Sub
 
@@ -1469,11 +1465,9 @@ Public Class MainWindow
             Handles PlaylistView.DragDrop
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             Dim listFichierAdd As ArrayList
-            Dim rootDir As String
             Dim curFiles As String()
             Dim dropedfile() As String = e.Data.GetData("FileDrop", False)
             listFichierAdd = New ArrayList
-            Dim tmpFileFind As String
             Dim existingExtensions As String() = _
             Split("*.mp1;*.mp2;*.mp3;*.wma;" _
                   & "*.wav;*.ogg;*.aiff;*.m2a;" _
@@ -1489,12 +1483,10 @@ Public Class MainWindow
                   & "*.avi;*.mpg;*.wmv" _
                 , ";")
 
-            For Each _path As String In dropedfile
-                rootDir = _path
+            For Each rootDir As String In dropedfile
                 If (System.IO.File.GetAttributes(rootDir) And System.IO.FileAttributes.Directory) = System.IO.FileAttributes.Directory Then
                     For Each tmpFileExt As String In existingExtensions
-                        tmpFileFind = tmpFileExt
-                        curFiles = Directory.GetFiles(rootDir, tmpFileFind, SearchOption.AllDirectories)
+                        curFiles = Directory.GetFiles(rootDir, tmpFileExt, SearchOption.AllDirectories)
                         ' A three-letter pattern also matches longer extensions (*.aif finds .aiff), which have their own.
                         listFichierAdd.AddRange(Array.FindAll(curFiles, Function(f) ("*" & Path.GetExtension(f)).Equals(tmpFileExt, StringComparison.OrdinalIgnoreCase)))
                     Next
@@ -1509,9 +1501,7 @@ Public Class MainWindow
             curFiles = Nothing
             dropedfile = Nothing
             listFichierAdd = Nothing
-            rootDir = Nothing
             existingExtensions = Nothing
-            tmpFileFind = Nothing
         End If
     End Sub
 
@@ -1600,10 +1590,9 @@ Public Class MainWindow
     End Function
 
     Private Function AddFilesKHzBapsDureeBass_ex(ByVal StrFilename As String, ByVal tmp_handle_chan As Integer) As Integer
-        Dim hStream As Integer = tmp_handle_chan
         Dim tmp_freq As Integer
 
-        Bass.BASS_ChannelGetAttributes(hStream, tmp_freq, Nothing, Nothing)
+        Bass.BASS_ChannelGetAttributes(tmp_handle_chan, tmp_freq, Nothing, Nothing)
 
         If tmp_freq = 0 Then
             tmp_freq = 44100
@@ -1683,7 +1672,6 @@ Public Class MainWindow
     End Sub
 
     Friend Sub refreshplaylist(ByVal lw As ListView, ByVal min As Integer, ByVal max As Integer)
-        Dim infofiles As FileInfo
         Dim mystringtemp() As String, i As Integer, intTrackNumber As Integer, strMask As String, strCustomMask As String
         Dim maxindice As Integer
 
@@ -1741,7 +1729,6 @@ Public Class MainWindow
         mystringtemp = Nothing
         intTrackNumber = Nothing
         strMask = Nothing
-        infofiles = Nothing
         i = Nothing
         strCustomMask = Nothing
     End Sub
