@@ -18,7 +18,7 @@ Public Class DialogTests
     End Function
 
     <Fact>
-    Public Sub J4_FolderScanAddsTheMatchingFilesKeptOpenOrClosing()
+    Public Sub FolderScanAddsTheMatchingFilesKeptOpenOrClosing()
         Player.Reset()
         Dim w = Player.Window, folder = Player.NewFolder(), inner = Path.Combine(folder, "sous")
         Directory.CreateDirectory(inner)
@@ -56,7 +56,7 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub J20_FileCheckListsMissingAndUnreadableFiltersAndDeletesTheChecked()
+    Public Sub FileCheckListsMissingAndUnreadableFiltersAndDeletesTheChecked()
         Dim folder = Player.NewFolder()
         Dim good = Player.MakeWav(Path.Combine(folder, "bon.wav"), 1), bad = Path.Combine(folder, "illisible.mp3")
         File.WriteAllText(bad, "pas du son")
@@ -82,7 +82,7 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub J22_OptionsPagesShowTheSettingsApplySavesCancelLeavesOkSavesAndCloses()
+    Public Sub OptionsPagesShowTheSettingsApplySavesCancelLeavesOkSavesAndCloses()
         Dim w = Player.Window, before = My.Settings.GP2SettingGeneralOpacity
         Dim open = Function()
             Player.OnUi(Sub() w.OptionsMenuItem.PerformClick())
@@ -111,7 +111,7 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub J28_AboutShowsTheVersionHandsItsLinkToTheDesktopMovesAndCloses()
+    Public Sub AboutShowsTheVersionHandsItsLinkToTheDesktopMovesAndCloses()
         Dim w = Player.Window, log = Path.Combine(Player.NewFolder(), "desktop.log")
         Environment.SetEnvironmentVariable("DESKTOP_LOG", log)
         Player.OnUi(Sub() Player.Raise(w.AboutLink, "LinkClicked", New LinkLabelLinkClickedEventArgs(w.AboutLink.Links(0))))
@@ -128,7 +128,7 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub J29_FxOpensThePluginListOnThePlayingChannelAndBringsItBack()
+    Public Sub FxOpensThePluginListOnThePlayingChannelAndBringsItBack()
         Dim w = Add(Player.MakeWav(Path.Combine(Player.NewFolder(), "fx.wav"), 30))
         Player.OnUi(Sub() Player.Click(w.PlayButton))
         Player.WaitFor(Function() w.TitleTimer.Enabled)
@@ -145,7 +145,7 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub J35_TrackWindowPlaysTheFileAndItsMenusAnswer()
+    Public Sub TrackWindowPlaysTheFileAndItsMenusAnswer()
         Dim file = Player.MakeWav(Path.Combine(Player.NewFolder(), "piste.wav"), 1)
         Dim w = Add(file)
         Player.OnUi(Sub() w.InfosDetailsItem.PerformClick())

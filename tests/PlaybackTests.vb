@@ -1,4 +1,4 @@
-' Playback jobs (J5-J12, J21, J27, J30, J34) and their rules: requests to the playing thread, the list's ends.
+' Playback and its rules: requests to the playing thread, the list's ends.
 Public Class PlaybackTests
     Shared ReadOnly Hidden As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Static
 
@@ -90,7 +90,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub J5_PlayShowsTitleTimePositionAndLevelsThenPlaysTheNextRow()
+    Public Sub PlayShowsTitleTimePositionAndLevelsThenPlaysTheNextRow()
         Started(3, 5)
         Dim title = Player.OnUi(Function() W.PlaylistView.Items(0).SubItems(1).Text)
         Player.WaitFor(Function() W.TitleLabel.Text = title AndAlso W.TagDisplay.Text <> title AndAlso W.TagDisplay.Text.Length = title.Length + 3 AndAlso
@@ -100,7 +100,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub J5_DoubleClickAndPlaylistMenuPlayTheSelectedRow()
+    Public Sub DoubleClickAndPlaylistMenuPlayTheSelectedRow()
         Load(Wavs(5, 5))
         Player.OnUi(Sub() W.PlaylistView.Items(1).Selected = True)
         Mouse(W.PlaylistView, "DoubleClick")
@@ -110,7 +110,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub J5_WithShuffleTheEndPlaysARandomRow()
+    Public Sub WithShuffleTheEndPlaysARandomRow()
         Player.OnUi(Sub() W.ShuffleCheckBox.Checked = True)
         Try
             Started(0.5) ' the only row: without shuffle nothing follows
@@ -123,7 +123,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub J6_PauseStopsTheClockThenPauseOrPlayGoesOn()
+    Public Sub PauseStopsTheClockThenPauseOrPlayGoesOn()
         Started(6)
         Player.WaitFor(Function() Secs() > 1.5)
         For Each goOn As Control In New Control() {W.PauseButton, W.PlayButton}
@@ -140,7 +140,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub J7_StopEndsPlaybackAndResetsTheDisplays()
+    Public Sub StopEndsPlaybackAndResetsTheDisplays()
         Started(5)
         Player.WaitFor(Function() W.PositionSlider.Value = 1 AndAlso W.LeftPeakLevel.Value > 0)
         Dim h = Chan()
@@ -151,7 +151,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub J8_NextAndPreviousButtonsPlayTheNeighbouringRow()
+    Public Sub NextAndPreviousButtonsPlayTheNeighbouringRow()
         Started(5, 5)
         Press(W.PlaylistNextButton)
         Playing(1)
@@ -209,7 +209,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub J9_DraggingThePositionSliderSeeks()
+    Public Sub DraggingThePositionSliderSeeks()
         Started(8)
         Dim x = Player.OnUi(Function() W.PositionSlider.Width * 3 \ 4)
         Mouse(W.PositionSlider, "MouseDown", 10)
@@ -220,7 +220,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub J10_VolumeKnobDragAndWheelSetChannelVolumeAndLabel()
+    Public Sub VolumeKnobDragAndWheelSetChannelVolumeAndLabel()
         Started(5)
         Player.OnUi(Sub() W.VolumeKnob.Value = 50)
         Mouse(W.VolumeKnob, "MouseDown", 20, 30)
@@ -233,7 +233,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub J11_BalanceSliderPansTheChannelAndDoubleClickCentresIt()
+    Public Sub BalanceSliderPansTheChannelAndDoubleClickCentresIt()
         Started(5)
         Mouse(W.BalanceSlider, "MouseDown", 90)
         Mouse(W.BalanceSlider, "MouseMove", 100)
@@ -249,7 +249,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub J12_FrequencySliderAndKeepBoxesSetRateAndTempo()
+    Public Sub FrequencySliderAndKeepBoxesSetRateAndTempo()
         Started(10)
         Mouse(W.FrequencySlider, "MouseMove", 200) ' +50 %
         Assert.Equal(66150, Attr()(0))
@@ -277,7 +277,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub J12_ReverseAndSpeakersRestartThePlayingFileWhereItWas()
+    Public Sub ReverseAndSpeakersRestartThePlayingFileWhereItWas()
         Dim speakers = My.Settings.GP2SettingGeneralCustomNbSpeakers
         Started(10)
         Try
@@ -307,7 +307,7 @@ Public Class PlaybackTests
     <InlineData(True, "Correct")>
     <InlineData(False, "Delete")>
     <InlineData(False, "Lazy")>
-    Public Sub J21_AFileThatCannotPlayMarksItsRowAndTheErrorWindowActsOnIt(missing As Boolean, choice As String)
+    Public Sub AFileThatCannotPlayMarksItsRowAndTheErrorWindowActsOnIt(missing As Boolean, choice As String)
         Dim folder = Player.NewFolder()
         Dim bad = Path.Combine(folder, "bad.mp3"), good = Player.MakeWav(Path.Combine(folder, "good.wav"), 1)
         If Not missing Then File.WriteAllText(bad, "pas du son")
@@ -330,7 +330,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub J27_ClickingTheTimeSwapsElapsedAndRemaining()
+    Public Sub ClickingTheTimeSwapsElapsedAndRemaining()
         Started(5)
         Player.WaitFor(Function() W.TimeDisplay.Text.StartsWith("-") Or W.TimeLabel.Text.StartsWith("-"))
         Dim swapped = Shown(W.TimeDisplay).StartsWith("-")
@@ -342,7 +342,7 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub J30_TheChosenSoundfontIsKeptAndHandedToAMidiFile()
+    Public Sub TheChosenSoundfontIsKeptAndHandedToAMidiFile()
         Dim folder = Player.NewFolder()
         Dim font = Path.Combine(folder, "banque.sf2"), mid = Path.Combine(folder, "air.mid")
         File.WriteAllText(font, "sf2")
@@ -368,7 +368,7 @@ Public Class PlaybackTests
     <InlineData("tab.gp5", True)>
     <InlineData("tab.gp", False)>
     <InlineData("tab", False)>
-    Public Sub J34_AGuitarProFileGivesItsRowTitleArtistAndAlbum(name As String, read As Boolean)
+    Public Sub AGuitarProFileGivesItsRowTitleArtistAndAlbum(name As String, read As Boolean)
         Dim gp = Path.Combine(Player.NewFolder(), name)
         Using f As New BinaryWriter(File.Create(gp), Text.Encoding.GetEncoding("iso-8859-1"))
             f.Write(CByte(24))

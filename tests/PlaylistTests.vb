@@ -23,7 +23,7 @@ Public Class PlaylistTests
     End Sub
 
     <Fact>
-    Public Sub J2_BrowseAddsTheChosenFilesAsRowsAndSavesThePlaylist()
+    Public Sub BrowseAddsTheChosenFilesAsRowsAndSavesThePlaylist()
         Player.Reset()
         Dim folder As String = Player.NewFolder()
         Dim wav As String = Player.MakeWav(Path.Combine(folder, "un.wav"), 1)
@@ -37,7 +37,7 @@ Public Class PlaylistTests
     End Sub
 
     <Fact>
-    Public Sub J3_DroppedFoldersAreSearchedWithTheirSubfolders()
+    Public Sub DroppedFoldersAreSearchedWithTheirSubfolders()
         Dim folder As String = Player.NewFolder()
         Dim files As String() = {Player.MakeWav(Path.Combine(folder, "a.wav"), 0.2), Player.MakeWav(Path.Combine(Directory.CreateDirectory(Path.Combine(folder, "sub")).FullName, "b.wav"), 0.2)}
         File.WriteAllText(Path.Combine(folder, "c.txt"), "")
@@ -50,7 +50,7 @@ Public Class PlaylistTests
     End Sub
 
     <Fact>
-    Public Sub J13_SaveWritesTheRowsPathsThatBrowseLoadsBack()
+    Public Sub SaveWritesTheRowsPathsThatBrowseLoadsBack()
         Player.Reset()
         Dim files As String() = Wavs("a.wav", "b.wav")
         Drop(w.PlaylistView, files)
@@ -77,7 +77,7 @@ Public Class PlaylistTests
     End Sub
 
     <Fact>
-    Public Sub J14_DeleteKeyButtonAndMenusRemoveRowsAndTheSavedPlaylistFollows()
+    Public Sub DeleteKeyButtonAndMenusRemoveRowsAndTheSavedPlaylistFollows()
         Player.Reset()
         Dim files As String() = Wavs("a.wav", "b.wav", "c.wav", "d.wav", "e.wav")
         Drop(w.PlaylistView, files)
@@ -97,7 +97,7 @@ Public Class PlaylistTests
     End Sub
 
     <Fact>
-    Public Sub J15_SearchSelectsTheFirstThenTheNextMatchAndTheSearchWindowListsThem()
+    Public Sub SearchSelectsTheFirstThenTheNextMatchAndTheSearchWindowListsThem()
         Player.Reset()
         Drop(w.PlaylistView, Wavs("rock1.wav", "pop.wav", "rock2.wav"))
         Dim selected As Func(Of Boolean)() = {Function() w.PlaylistView.SelectedIndices.Contains(0), Function() w.PlaylistView.SelectedIndices.Contains(2)}
@@ -117,7 +117,7 @@ Public Class PlaylistTests
     End Sub
 
     <Fact>
-    Public Sub J16_OptionsValidateRebuildsTheRowsAndKeepsMaskAndSeparator()
+    Public Sub OptionsValidateRebuildsTheRowsAndKeepsMaskAndSeparator()
         Player.Reset()
         Dim song As String = Path.Combine(Player.NewFolder(), "s.mp3")
         File.Copy(Path.Combine(Player.Data, "song.mp3"), song)
@@ -166,7 +166,7 @@ Public Class PlaylistTests
     End Sub
 
     <Fact>
-    Public Sub J17_ColumnClickSortsTheRowsAndTogglesTheOrder()
+    Public Sub ColumnClickSortsTheRowsAndTogglesTheOrder()
         Player.Reset()
         Dim files As String() = Wavs("b.wav", "c.wav", "a.wav")
         Drop(w.PlaylistView, files)
@@ -181,7 +181,7 @@ Public Class PlaylistTests
     End Sub
 
     <Fact>
-    Public Sub J18_RowTooltipsShowAsChosenAndTheChoicesAreKept()
+    Public Sub RowTooltipsShowAsChosenAndTheChoicesAreKept()
         Player.Reset()
         Dim song As String = Path.Combine(Player.NewFolder(), "s.mp3")
         File.Copy(Path.Combine(Player.Data, "song.mp3"), song)
@@ -214,7 +214,7 @@ Public Class PlaylistTests
     End Sub
 
     <Fact>
-    Public Sub J19_InfosOpenTheTrackWindowHandTheFolderToTheDesktopAndShowTheDebugBox()
+    Public Sub InfosOpenTheTrackWindowHandTheFolderToTheDesktopAndShowTheDebugBox()
         Player.Reset()
         Dim file As String = Player.MakeWav(Path.Combine(Player.NewFolder(), "a.wav"), 2)
         Drop(w.PlaylistView, file)

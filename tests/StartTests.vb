@@ -36,7 +36,7 @@ End Module
 Public Class StartTests
 
     <Fact>
-    Public Sub J1_StartAppliesTheSettingsAndAddsTheArgumentsAfterTheSavedPlaylist()
+    Public Sub StartAppliesTheSettingsAndAddsTheArgumentsAfterTheSavedPlaylist()
         Dim folder = Player.NewFolder()
         Dim saved = Player.MakeWav(Path.Combine(folder, "saved.wav"), 1), arg = Player.MakeWav(Path.Combine(folder, "arg.wav"), 1)
         Started.Start(saved, arg)

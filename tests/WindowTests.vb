@@ -16,7 +16,7 @@ End Module
 Public Class WindowTests
 
     <Fact>
-    Public Sub J23_TransparencyItemsSetTheOpacityAndKeepIt()
+    Public Sub TransparencyItemsSetTheOpacityAndKeepIt()
         Dim w = Player.Window, before = My.Settings.GP2SettingGeneralOpacity
         For Each item As MenuItem In w.TransparencyItem.MenuItems
             Player.OnUi(Sub() item.PerformClick())
@@ -28,7 +28,7 @@ Public Class WindowTests
     End Sub
 
     <Fact>
-    Public Sub J24_AlwaysOnTopIsKeptTopEdgeAndCentringOnTheOtherScreen()
+    Public Sub AlwaysOnTopIsKeptTopEdgeAndCentringOnTheOtherScreen()
         Dim w = Player.Window, onTop = Player.OnUi(Function() w.TopMost)
         For Each expected As Boolean In {Not onTop, onTop}
             Player.OnUi(Sub() w.AlwaysOnTopItem.PerformClick())
@@ -48,7 +48,7 @@ Public Class WindowTests
     End Sub
 
     <Fact>
-    Public Sub J25_MinimizeHidesToTheTrayAndQuitStopsFreesTheEngineAndSaves()
+    Public Sub MinimizeHidesToTheTrayAndQuitStopsFreesTheEngineAndSaves()
         Dim w = Player.Window
         Player.OnUi(Sub() Player.Click(w.MinimizeButton))
         Assert.Equal({False, True}, Player.OnUi(Function() {w.Visible, w.TrayIcon.Visible}))
@@ -83,7 +83,7 @@ Public Class WindowTests
     End Sub
 
     <Fact>
-    Public Sub J26_DragMovesResizeCornerResizesPlaylistButtonShowsAndHides()
+    Public Sub DragMovesResizeCornerResizesPlaylistButtonShowsAndHides()
         Dim w = Player.Window
         Player.OnUi(Sub() w.Location = New Point(200, 200))
         Player.OnUi(Sub() Gestures.Drag(w.TitleLabel, 30, 20))
@@ -122,7 +122,7 @@ Public Class WindowTests
     End Sub
 
     <Fact>
-    Public Sub J31_KeysThroughTheHookPlayPauseSkipStopAndSetTheVolume()
+    Public Sub KeysThroughTheHookPlayPauseSkipStopAndSetTheVolume()
         Dim folder = Player.NewFolder()
         Dim a = Player.MakeWav(Path.Combine(folder, "a.wav"), 30), b = Player.MakeWav(Path.Combine(folder, "b.wav"), 30)
         Dim w = DialogTests.Add(a, b)
@@ -142,7 +142,7 @@ Public Class WindowTests
     End Sub
 
     <Fact>
-    Public Sub J32_MenuButtonOpensTheMainMenuAtTheButton()
+    Public Sub MenuButtonOpensTheMainMenuAtTheButton()
         Dim w = Player.Window
         ' Mono keeps a shown context menu in a loop of its own until it is hidden.
         w.BeginInvoke(New Action(Sub() Player.Click(w.MenuButton)))
@@ -153,7 +153,7 @@ Public Class WindowTests
     End Sub
 
     <Fact>
-    Public Sub J33_InvokeChangeMainScreenShowsTheTextOnThePlayersScreen()
+    Public Sub InvokeChangeMainScreenShowsTheTextOnThePlayersScreen()
         Dim w = Player.Window
         Dialogs.MainWindow.InvokeChangeMainScreen("Message de test")
         Player.WaitFor(Function() w.TagDisplay.Text = "Message de test")
