@@ -11,15 +11,21 @@ Friend Module Player
         Get
             If uiThread Is Nothing Then
                 Environment.SetEnvironmentVariable("PATH", Path.GetFullPath(Path.Combine(Data, "..", "..", "stubs", "desktop")) & ":" & Environment.GetEnvironmentVariable("PATH"))
+                Dim failure As Exception = Nothing
                 uiThread = New Threading.Thread(Sub()
-                                                    mainWindow = Global.My.MyProject.Forms.MainWindow
+                                                    Try
+                                                        mainWindow = Global.My.MyProject.Forms.MainWindow
+                                                    Catch ex As Exception
+                                                        failure = ex
+                                                    End Try
                                                     started.Set()
-                                                    Application.Run(mainWindow)
+                                                    If failure Is Nothing Then Application.Run(mainWindow)
                                                 End Sub)
                 uiThread.SetApartmentState(Threading.ApartmentState.STA)
                 uiThread.IsBackground = True
                 uiThread.Start()
                 started.WaitOne()
+                If failure IsNot Nothing Then Throw New InvalidOperationException("the window did not open", failure)
                 WaitFor(Function() Not mainWindow.Worker.IsBusy AndAlso Not mainWindow.LoadLabel.Visible)
             End If
             Return mainWindow
@@ -133,13 +139,16 @@ Friend Module Player
         Raise(target, "Click", EventArgs.Empty)
     End Sub
 
-    ''' <summary>Empties the playlist and stops what plays.</summary>
+    ''' <summary>Empties the playlist, stops what plays and waits for the playing thread to end.</summary>
     Friend Sub Reset()
         Dim w As Dialogs.MainWindow = Window
         OnUi(Sub()
                  w.PlayerState = Dialogs.MainWindow.PlayerState2.StopRequested
                  w.PlaylistView.Items.Clear()
              End Sub)
-        Threading.Thread.Sleep(100)
+        Dim playing = CType(GetType(Dialogs.MainWindow).GetField("playingThread", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(w), Threading.Thread)
+        Assert.True(playing Is Nothing OrElse playing.Join(10000), "the playing thread did not stop")
+        OnUi(Sub()
+             End Sub) ' what that thread left for the window is done first
     End Sub
 End Module
